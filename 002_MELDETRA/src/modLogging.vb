@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Xml
+Imports System.Xml.XPath
+Imports System.Windows.Forms
+
+Module modLogging
+
+    ''' <summary>
+    ''' XmlResolver = Nothing stops DTDs and external entities from being fetched. A missing or
+    ''' unparsable file yields an empty LOGGING root, which replaces the file on the next save.
+    ''' </summary>
+    Public Function LoadDomDocument(ByVal XML As String) As XmlDocument
+        Dim doc As New XmlDocument
+        doc.XmlResolver = Nothing
+        Dim LogFile As FileInfo
+        ' The relative name resolves against the current directory, while saving uses
+        ' Application.StartupPath. They are the same file only when those folders match.
+        LogFile = My.Computer.FileSystem.GetFileInfo(XML)
+        If Not LogFile.Exists Then
+            'No Xml file? Create a new DOM
+            doc.LoadXml("<" & "LOGGING></LOGGING>")
+        Else
+            Try
+                doc.Load(XML)
+            Catch ex As Exception
+                doc.LoadXml("<" & "LOGGING></LOGGING>")
+            End Try
+        End If
+        LoadDomDocument = doc
+    End Function
+    Public Sub ClearAllXmlEntrys()
+        Dim doc As New XmlDocument
+        Dim root As XmlElement
+        doc = LoadDomDocument("XMLLog.xml")
+        root = doc.SelectSingleNode( _
+          "//LOGGING")
+        ' RemoveAll drops both the children and the attributes, leaving an empty LOGGING element.
+        root.RemoveAll()
+        doc.Save(Application.StartupPath & "\XMLLog.xml")
+    End Sub
+    ''' <summary>
+    ''' Takes quote, markup and separator characters out of log text.
+    ''' </summary>
+    Public Function StripChars(ByVal Line As String) As String
+        Line = Line.Replace("'", "")
+        Line = Line.Replace("""", "")
+        Line = Line.Replace("&", "")
+        Line = Line.Replace(";", "")
+        Line = Line.Replace(",", "")
+        Line = Line.Replace("<", "")
+        Line = Line.Replace(">", "")
+        StripChars = Line
+    End Function
+    Public Sub AddLogEntry(ByVal LogLine As String, ByVal Type As String, Optional ByVal Parset As String = "")
+        Dim doc As New XmlDocument
+        Dim root As XmlElement
+        Dim e As XmlElement
+        Dim x As XmlAttribute
+        ' Any failure skips that step and continues, so logging never raises an error to callers.
+        ' Type, upper-cased, must be a valid element name such as INFO or FILE.
+        On Error Resume Next
+        LogLine = StripChars(LogLine)
+        doc = LoadDomDocument("XMLLog.xml")
+        root = doc.SelectSingleNode( _
+              "//LOGGING")
+        If Not Parset = "" Then
+            ' When there is no PARSET at all, the first one gets this name, so the named lookup
+            ' below finds it and no duplicate is made.
+            e = doc.SelectSingleNode( _
+                "//LOGGING/PARSET")
+            If e Is Nothing Then
+                e = doc.CreateElement("PARSET")
+                x = doc.CreateAttribute("Name")
+                x.Value = Parset
+                e.Attributes.Append(x)
+                root.AppendChild(e)
+            End If
+            ' Parset sits inside '...' in the XPath, so a name containing an apostrophe makes the
+            ' lookup fail.
+            e = doc.SelectSingleNode( _
+                  "//LOGGING/PARSET[@Name='" & Parset & "']")
+            If e Is Nothing Then
+                e = doc.CreateElement("PARSET")
+                x = doc.CreateAttribute("Name")
+                x.Value = Parset
+                e.Attributes.Append(x)
+                root.AppendChild(e)
+            End If
+            e = doc.SelectSingleNode( _
+                 "//LOGGING/PARSET[@Name='" & Parset & "']")
+            Dim e2 As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
+            e2.InnerText = LogLine
+            e.AppendChild(e2)
+        Else
+            Dim e2 As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
+            e2.InnerText = LogLine
+            root.AppendChild(e2)
+        End If
+
+        ' The whole document is rewritten for each entry.
+        doc.Save(Application.StartupPath & "\XMLLog.xml")
+    End Sub
+End Module
