@@ -1,7 +1,7 @@
 Imports System.Collections.Generic
 
 Module modGlobals
-    Public d As Decompressor
+    Public objRAR As Decompressor
     Public Par2Process As System.Diagnostics.Process = New System.Diagnostics.Process
     Public bVerifyOnly As Boolean
     ''' <summary>
