@@ -52,7 +52,7 @@ Public Class frmMain
         frmStatus.Cursor = Cursors.WaitCursor
         Dim iCount As Integer = 0
 
-        FileExtensionArray(0) = "*.Par2"
+        FileExtensionArray(0) = "*.par2"
         frmStatus.TopMost = True
         frmStatus.Show()
         frmStatus.SetStatus("Searching for par2 sets", "One moment please...", 0)
@@ -107,7 +107,7 @@ Public Class frmMain
         ListViewPar2Files.Sorting = SortOrder.Ascending
         Dim SelectedPath As DialogResult = FolderBrowserDialog.ShowDialog()
         If SelectedPath = Windows.Forms.DialogResult.OK Then
-            SaveRegSetting("LastPath", FolderBrowserDialog.SelectedPath)
+            My.Settings.LastPath = FolderBrowserDialog.SelectedPath
             SearchForPar2SetsInFolder(FolderBrowserDialog.SelectedPath)
 
         End If
@@ -396,6 +396,7 @@ Public Class frmMain
         Call StartProcessingParList()
 
         ListViewPar2Files.Enabled = True
+        frmResults.Show()
 
         If My.Settings.ShutdownComputer Then
             frmShutdown.Visible = True

@@ -84,6 +84,6 @@ Public Class frmShutdown
 
     Private Sub chkDoNotPromptAgain_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDoNotPromptAgain.CheckedChanged
         ' Saved on every change, before the dialog closes.
-        SaveRegSetting("DoNotAskShutdown", chkDoNotPromptAgain.Checked)
+        My.Settings.DoNotAskShutdown = chkDoNotPromptAgain.Checked
     End Sub
 End Class

@@ -283,7 +283,7 @@ Module modFileAndFolderActions
             If blnDeleteToRecycleBin = True Then
                 My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             Else
-                My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.DeleteFile(File)
             End If
         Next
         DeletePar2Files = True
@@ -350,7 +350,7 @@ error_Renamed:
             If blnDeleteToRecycleBin = True Then
                 My.Computer.FileSystem.DeleteFile(SourceFolder & "\" & objListViewItem.Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             Else
-                My.Computer.FileSystem.DeleteFile(SourceFolder & "\" & objListViewItem.Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.DeleteFile(SourceFolder & "\" & objListViewItem.Text)
             End If
         Next
 
@@ -362,7 +362,7 @@ error_Renamed:
             If blnDeleteToRecycleBin = True Then
                 My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             Else
-                My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.DeleteFile(File)
             End If
         Next File
         frmMain.ToolStripStatusLabel.Text = ""

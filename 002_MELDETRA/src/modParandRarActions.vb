@@ -45,7 +45,7 @@ Module modParandRarActions
             End If
 
             'Copy Par file to the temp folder
-            My.Computer.FileSystem.CopyFile(ParFile, TempFolder & Replace(ParFile, GetFolderNameFromFile(ParFile) & "\", "", Compare:=CompareMethod.Text), True)
+            My.Computer.FileSystem.CopyFile(ParFile, TempFolder & Replace(ParFile, GetFolderNameFromFile(ParFile) & IO.Path.DirectorySeparatorChar, "", Compare:=CompareMethod.Text), True)
 
             AddLogEntry("Verify process for: " & ParSet & " started at: " & TimeString, "VERIFYSTARTED", ParSet)
             frmMain.btnProcessManipulation.Visible = True
@@ -74,7 +74,7 @@ Module modParandRarActions
                         ' Dropping the last 5 characters removes ".par2", then the folder prefix
                         ' is stripped. For example, "C:\dl\set.par2" becomes "set", the base name
                         ' used for deletion.
-                        Dim Par2FileName As String = Replace(Mid(ParFile, 1, Len(ParFile) - 5), GetFolderNameFromFile(ParFile) & "\", "", Compare:=CompareMethod.Text)
+                        Dim Par2FileName As String = Replace(Mid(ParFile, 1, Len(ParFile) - 5), GetFolderNameFromFile(ParFile) & IO.Path.DirectorySeparatorChar, "", Compare:=CompareMethod.Text)
                         If My.Settings.DeletePar2Files Then
                             AddLogEntry("Par2 files for: " & ParSet & " deleted!", "DELETEPAR2FILES", ParSet)
                             DeletePar2Files(Par2FileName, GetFolderNameFromFile(ParFile))
@@ -101,7 +101,7 @@ Module modParandRarActions
                         Next
                     End If
 
-                    Dim Par2FileName As String = Replace(Mid(ParFile, 1, Len(ParFile) - 5), GetFolderNameFromFile(ParFile) & "\", "", Compare:=CompareMethod.Text)
+                    Dim Par2FileName As String = Replace(Mid(ParFile, 1, Len(ParFile) - 5), GetFolderNameFromFile(ParFile) & IO.Path.DirectorySeparatorChar, "", Compare:=CompareMethod.Text)
                     If My.Settings.DeletePar2Files Then
                         AddLogEntry("Par2 files for: " & ParSet & " deleted!", "DELETEPAR2FILES", ParSet)
                         DeletePar2Files(Par2FileName, GetFolderNameFromFile(ParFile))

@@ -1,0 +1,94 @@
+Imports MELDETRA
+
+''' <summary>
+''' The jobs of MELDETRA, run through its main window as the program itself creates it
+''' </summary>
+<TestFixture()> _
+Public Class MELDETRATests
+    Private Settings As MELDETRA.My.MySettings = MELDETRA.My.MySettings.Default
+    Private Source As String
+
+    Private ReadOnly Property Main() As frmMain
+        Get
+            Return MELDETRA.My.MyProject.Forms.frmMain
+        End Get
+    End Property
+
+    <OneTimeSetUp()> _
+    Public Sub StartProgram()
+        Settings.FileWatchPath = TestFiles.NewFolder("watch")
+        Settings.ShutdownComputer = False
+        Settings.EnableMailChecker = False
+        Source = TestFiles.NewFolder("source")
+        File.WriteAllText(Path.Combine(Source, "a.txt"), String.Join(vbLf, Enumerable.Range(1, 3000)))
+        File.WriteAllText(Path.Combine(Source, "b.txt"), String.Join(vbLf, Enumerable.Range(5000, 4000)))
+    End Sub
+
+    <SetUp()> _
+    Public Sub ShowMain()
+        Main.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' A folder with the set "show": show.rar and show.r00 holding a.txt and b.txt, show.nfo and
+    ''' par2 files with Redundancy percent recovery data
+    ''' </summary>
+    Private Function ShowSet(ByVal Name As String, ByVal Redundancy As Integer) As String
+        Dim Folder As String = TestFiles.NewFolder(Name)
+        TestFiles.WriteRar(Folder, "show", Path.Combine(Source, "a.txt"), Path.Combine(Source, "b.txt"))
+        File.WriteAllText(Path.Combine(Folder, "show.nfo"), "info")
+        TestFiles.CreatePar2(Folder, "show", Redundancy, "show.rar", "show.r00")
+        Return Folder
+    End Function
+
+    Private Function Row(ByVal ParSet As String) As ListViewItem
+        Return Main.ListViewPar2Files.FindItemWithText(ParSet)
+    End Function
+
+    <Test()> _
+    Public Sub StartShowsTitleAndLogsStart()
+        StringAssert.StartsWith("MELDETRA - Usenet Automation (BETA) - ", Main.Text)
+        StringAssert.Contains("Program started...", File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml")))
+    End Sub
+
+    <Test()> _
+    Public Sub ChooseFolderListsEachSetOnce()
+        Dim Folder As String = ShowSet("choose", 30)
+        Directory.CreateDirectory(Path.Combine(Folder, "sub"))
+        File.Copy(Path.Combine(Folder, "show.par2"), Path.Combine(Folder, "sub", "other.par2"))
+        Main.ListViewPar2Files.Items.Clear()
+        Settings.ParsetSubFolders = False
+        Main.SearchForPar2SetsInFolder(Folder)
+        Assert.AreEqual(1, Main.ListViewPar2Files.Items.Count)
+        Assert.AreEqual("show", Main.ListViewPar2Files.Items(0).Text)
+        Settings.ParsetSubFolders = True
+        Main.SearchForPar2SetsInFolder(Folder)
+        Assert.AreEqual(2, Main.ListViewPar2Files.Items.Count)
+    End Sub
+
+    <Test()> _
+    Public Sub GoRepairsExtractsAndDeletesTheSet()
+        Dim Folder As String = ShowSet("go", 30)
+        Dim Damaged As Byte() = File.ReadAllBytes(Path.Combine(Folder, "show.r00"))
+        Damaged(200) = Damaged(200) Xor CByte(1)
+        File.WriteAllBytes(Path.Combine(Folder, "show.r00"), Damaged)
+        Settings.DeletePar2Files = True
+        Settings.DeleteRarFiles = True
+        Settings.KeepNFO = True
+        Settings.ExtractInDifferentPathThenSource = False
+        Main.ListViewPar2Files.Items.Clear()
+        Main.SearchForPar2SetsInFolder(Folder)
+        Main.btnGo.Enabled = True
+        Main.btnGo.PerformClick()
+
+        Assert.AreEqual("TotalOK", Row("show").ImageKey)
+        Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "a.txt")), File.ReadAllBytes(Path.Combine(Folder, "show", "a.txt")))
+        Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "b.txt")), File.ReadAllBytes(Path.Combine(Folder, "show", "b.txt")))
+        Assert.AreEqual(0, Directory.GetFiles(Folder, "*.par2").Length + Directory.GetFiles(Folder, "show.r*").Length)
+        Assert.IsTrue(File.Exists(Path.Combine(Folder, "~SavedNFOs", "show.nfo")))
+        Assert.AreEqual({"show.r00", "show.rar"}, Main.ListViewRarFiles.Groups("show").Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).OrderBy(Function(Name) Name).ToArray)
+        Assert.IsNotNull(MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Groups("ResultsOK").Items.Cast(Of ListViewItem).FirstOrDefault(Function(Item) Item.Text = "show"))
+        StringAssert.Contains("EXTRACTSUCCESEND", File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml")))
+    End Sub
+End Class
