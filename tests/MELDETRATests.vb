@@ -27,6 +27,7 @@ Public Class MELDETRATests
     <SetUp()> _
     Public Sub ShowMain()
         Main.Show()
+        MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Items.Clear()
         Application.DoEvents()
     End Sub
 
@@ -90,5 +91,55 @@ Public Class MELDETRATests
         Assert.AreEqual({"show.r00", "show.rar"}, Main.ListViewRarFiles.Groups("show").Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).OrderBy(Function(Name) Name).ToArray)
         Assert.IsNotNull(MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Groups("ResultsOK").Items.Cast(Of ListViewItem).FirstOrDefault(Function(Item) Item.Text = "show"))
         StringAssert.Contains("EXTRACTSUCCESEND", File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml")))
+    End Sub
+
+    <Test()> _
+    Public Sub GoMarksASetBeyondRepairAndMovesASetWithoutArchive()
+        Dim Folder As String = ShowSet("broken", 5)
+        File.WriteAllBytes(Path.Combine(Folder, "show.r00"), New Byte(99) {})
+        Settings.ExtractInDifferentPathThenSource = True
+        Settings.ExtractPath = TestFiles.NewFolder("extracted")
+        Main.ListViewPar2Files.Items.Clear()
+        Main.SearchForPar2SetsInFolder(Folder)
+        Main.btnGo.Enabled = True
+        Main.btnGo.PerformClick()
+        Assert.AreEqual("Repair needed", Row("show").SubItems(1).Text)
+        StringAssert.IsMatch("^You need \d+ more recovery blocks to be able to repair\.$", Row("show").SubItems(3).Text)
+        Assert.IsFalse(File.Exists(Path.Combine(Settings.ExtractPath, "show", "a.txt")))
+        Dim Results As frmResults = MELDETRA.My.MyProject.Forms.frmResults
+        StringAssert.StartsWith("show (You need", Results.ListViewResults.Groups("ResultsNOK").Items(0).Text)
+
+        Folder = TestFiles.NewFolder("docs")
+        File.WriteAllText(Path.Combine(Folder, "docs.txt"), New String("d"c, 5000))
+        TestFiles.CreatePar2(Folder, "docs", 40, "docs.txt")
+        Main.ListViewPar2Files.Items.Clear()
+        Main.SearchForPar2SetsInFolder(Folder)
+        Main.btnGo.Enabled = True
+        Main.btnGo.PerformClick()
+        Assert.AreEqual("TotalOK", Row("docs").ImageKey)
+        Assert.AreEqual(New String("d"c, 5000), File.ReadAllText(Path.Combine(Settings.ExtractPath, "docs", "docs.txt")))
+    End Sub
+
+    <Test()> _
+    Public Sub FileWatchProcessesASetAsItArrives()
+        Dim Folder As String = ShowSet("arriving", 30)
+        Dim Watch As String = Settings.FileWatchPath
+        Settings.ExtractInDifferentPathThenSource = False
+        Main.ListViewPar2Files.Items.Clear()
+        Main.btnAutoSense.PerformClick()
+        Assert.AreEqual("Stop FileWatch", Main.btnAutoSense.Text)
+        For Each Name As String In {"show.par2", "show.rar", "show.r00", "show.vol00+4.par2", "show.vol04+7.par2"}
+            If Row("show") Is Nothing OrElse Row("show").ImageKey <> "TotalOK" Then
+                File.Copy(Path.Combine(Folder, Name), Path.Combine(Watch, Name))
+                Dim Until As Date = Now.AddSeconds(5)
+                Do While Now < Until
+                    Application.DoEvents()
+                Loop
+            End If
+        Next
+        Assert.AreEqual("TotalOK", Row("show").ImageKey)
+        Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "b.txt")), File.ReadAllBytes(Path.Combine(Watch, "show", "b.txt")))
+        Main.btnAutoSense.PerformClick()
+        Assert.AreEqual("Start FileWatch", Main.btnAutoSense.Text)
     End Sub
 End Class

@@ -23,7 +23,7 @@ mail_location = maildir:$mail/Maildir
 log_path = $mail/dovecot.log
 CONF
 echo "meldetra:{PLAIN}secret:65534:65534::$mail" > $mail/users
-pgrep -x dovecot >/dev/null || dovecot -c $mail/dovecot.conf
+pkill dovecot; while pgrep dovecot >/dev/null; do sleep 0.2; done; dovecot -c $mail/dovecot.conf
 pgrep -f "aiosmtpd" >/dev/null || (cd $mail/smtp && nohup /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:25 -c aiosmtpd.handlers.Mailbox $mail/smtp/box > $mail/smtp.log 2>&1 &)
 for i in $(seq 20); do (exec 3<>/dev/tcp/127.0.0.1/110) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/25) 2>/dev/null && exit 0; sleep 0.5; done
 echo "servers did not start"; exit 1

@@ -396,6 +396,10 @@ Public Class frmMain
         Call StartProcessingParList()
 
         ListViewPar2Files.Enabled = True
+        ' Sets that failed were not reported yet.
+        For Each ListViewItemPar As ListViewItem In ListViewPar2Files.Items
+            frmResults.AddResultToListView(ListViewItemPar.Text, ListViewItemPar)
+        Next
         frmResults.Show()
 
         If My.Settings.ShutdownComputer Then
@@ -741,15 +745,15 @@ Public Class frmMain
         ImportMailResult = MsgBox("Are you sure you want to delete the following Parset?" & vbCrLf & vbCrLf & lvi.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Delete Parset?")
         If ImportMailResult = Windows.Forms.DialogResult.Yes Then
             ListViewPar2Files.Items.Remove(lvi)
-            ' Expects a rar group named after the set. Without one, lvig is Nothing and the loop
-            ' throws.
+            ' A set that was only listed has no rar group yet.
             Dim lvig As ListViewGroup = ListViewRarFiles.Groups(lvi.Text)
+            If lvig Is Nothing Then Exit Sub
             ' Items are removed from the highest index down, so each removal leaves the lower
             ' indices in place. With 3 items it removes indices 2, 1 and 0; i = 0 only ends the
             ' loop.
             For i = lvig.Items.Count To 0 Step -1
                 If i <> 0 Then
-                    lvig.Items.Remove(lvig.Items.Item(i - 1))
+                    ListViewRarFiles.Items.Remove(lvig.Items.Item(i - 1))
                 End If
             Next
             ListViewRarFiles.Groups.Remove(lvig)
