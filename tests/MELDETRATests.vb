@@ -142,4 +142,43 @@ Public Class MELDETRATests
         Main.btnAutoSense.PerformClick()
         Assert.AreEqual("Start FileWatch", Main.btnAutoSense.Text)
     End Sub
+
+    <Test()> _
+    Public Sub MailCheckSavesListsAnswersAndOpensTheNzb()
+        Settings.EnableMailChecker = True
+        Settings.POP3Server = "127.0.0.1"
+        Settings.POP3UserName = "meldetra"
+        Settings.POP3PassWord = "secret"
+        Settings.SMTPServer = "127.0.0.1"
+        Main.InitializeApplication()
+        TestFiles.ClearMailbox()
+        TestFiles.AddMail(TestFiles.MultipartMail("MELDETRA:NZB", "test.nzb", TestFiles.NzbFile(3)))
+        TestFiles.AddMail(TestFiles.PlainMail("Something else"))
+        Dim Answers As String = TestFiles.MailFolder & "/smtp/box/new"
+        Dim AnswerCount As Integer = If(Directory.Exists(Answers), Directory.GetFiles(Answers).Length, 0)
+        Dim StubLog As String = Path.Combine(TestFiles.NewFolder("stubs"), "stubs.log")
+        Environment.SetEnvironmentVariable("MELDETRA_STUB_LOG", StubLog)
+
+        Dim MailWindow As frmNzbEmail = MELDETRA.My.MyProject.Forms.frmNzbEmail
+        MailWindow.CheckMailForNzb()
+        Assert.IsTrue(MailWindow.Visible)
+        Dim Request As ListViewItem = MailWindow.lsvAttachements.Items(0)
+        Assert.AreEqual({"Holiday show [1/3]", "test.nzb", "poster@example.org"}, {Request.Text, Request.SubItems(1).Text, Request.SubItems(2).Text})
+        StringAssert.Contains("2010", Request.SubItems(3).Text)
+        Assert.AreEqual("3", Request.SubItems(4).Text)
+        Assert.AreEqual(1, MailWindow.colImages.Images.Count)
+        Assert.AreEqual(1, TestFiles.MailCount())
+        Dim Answer As String = File.ReadAllText(Directory.GetFiles(Answers).OrderBy(Function(Name) File.GetLastWriteTime(Name)).Last)
+        Assert.AreEqual(AnswerCount + 1, Directory.GetFiles(Answers).Length)
+        StringAssert.Contains("To: requester@example.org", Answer)
+        StringAssert.Contains("Subject: Action received: MELDETRA:NZB", Answer)
+        StringAssert.Contains("'test.nzb' (Containing: 3 files)", Answer)
+        StringAssert.Contains("xdg-open " & Path.Combine(Application.StartupPath, "Attachments", "test.nzb"), File.ReadAllText(StubLog))
+
+        MailWindow.Close()
+        MailWindow = MELDETRA.My.MyProject.Forms.frmNzbEmail
+        MailWindow.CheckMailForNzb()
+        Assert.IsFalse(MailWindow.Visible)
+        Settings.EnableMailChecker = False
+    End Sub
 End Class

@@ -1115,7 +1115,12 @@ Public Class frmMain
     End Sub
 
     Private Sub GotoTheMELDETRASiteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GotoTheMELDETRASiteToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://meldetra.example/")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono's shell execute does not reach the desktop's opener on Linux.
+            System.Diagnostics.Process.Start("xdg-open", "http://meldetra.example/")
+        Else
+            System.Diagnostics.Process.Start("http://meldetra.example/")
+        End If
 
     End Sub
 

@@ -58,6 +58,8 @@ Module modNZBFunctions
         Dim nzbProc As New Process()
         nzbProc.StartInfo.FileName = fi.FullName
         nzbProc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+        ' Mono's shell execute does not reach the desktop's opener, so on Linux it is started itself.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then nzbProc.StartInfo = New ProcessStartInfo("xdg-open", """" & fi.FullName & """")
         Try
             nzbProc.Start()
             frmMain.ToolStripStatusLabel.Text = "NZB gedetecteerd, gekoppeld programma wordt geprobeerd te starten en de files geprobeerd te downloaden..."
