@@ -91,6 +91,11 @@ Public Class MELDETRATests
         Assert.AreEqual({"show.r00", "show.rar"}, Main.ListViewRarFiles.Groups("show").Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).OrderBy(Function(Name) Name).ToArray)
         Assert.IsNotNull(MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Groups("ResultsOK").Items.Cast(Of ListViewItem).FirstOrDefault(Function(Item) Item.Text = "show"))
         StringAssert.Contains("EXTRACTSUCCESEND", File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml")))
+
+        Row("show").Focused = True
+        Row("show").Selected = True
+        Application.DoEvents()
+        Assert.AreEqual({"1", "1", "0", "2"}, {Main.lblOk.Text.Trim, Main.lblDamaged.Text.Trim, Main.lblMissing.Text.Trim, Main.lblTotal.Text.Trim})
     End Sub
 
     <Test()> _
@@ -167,7 +172,7 @@ Public Class MELDETRATests
         StringAssert.Contains("2010", Request.SubItems(3).Text)
         Assert.AreEqual("3", Request.SubItems(4).Text)
         Assert.AreEqual(1, MailWindow.colImages.Images.Count)
-        Assert.AreEqual(1, TestFiles.MailCount())
+        Assert.AreEqual(1, TestFiles.MailCount(1))
         Dim Answer As String = File.ReadAllText(Directory.GetFiles(Answers).OrderBy(Function(Name) File.GetLastWriteTime(Name)).Last)
         Assert.AreEqual(AnswerCount + 1, Directory.GetFiles(Answers).Length)
         StringAssert.Contains("To: requester@example.org", Answer)
@@ -180,5 +185,70 @@ Public Class MELDETRATests
         MailWindow.CheckMailForNzb()
         Assert.IsFalse(MailWindow.Visible)
         Settings.EnableMailChecker = False
+    End Sub
+
+    Private Sub Pump(ByVal Seconds As Double)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do While Now < Until
+            Application.DoEvents()
+        Loop
+    End Sub
+
+    <Test()> _
+    Public Sub SettingsAreCheckedTestedAndKeptForTheNextStart()
+        Dim Window As frmSettings = MELDETRA.My.MyProject.Forms.frmSettings
+        Window.Show()
+        Window.chkMailChecker.Checked = True
+        Window.txtPOP3Server.Text = ""
+        Window.OK_Button.PerformClick()
+        Assert.IsTrue(Window.Visible)
+        Assert.AreEqual("If mailchecker is enabled, the server cannot be empty...", Window.SettingsErrorProvider.GetError(Window.txtPOP3Server))
+
+        Window.TabControl1.SelectedTab = Window.tabNzbMail
+        Window.txtPOP3Server.Text = "127.0.0.1"
+        Window.txtPOP3UserName.Text = "meldetra"
+        Window.txtPOP3Password.Text = "wrong"
+        Window.Button1.PerformClick()
+        Assert.AreEqual(Drawing.Color.Red, Window.lblConnectionTest.BackColor)
+        Window.txtPOP3Password.Text = "secret"
+        Window.Button1.PerformClick()
+        Assert.AreEqual(Drawing.Color.Green, Window.lblConnectionTest.BackColor)
+
+        Window.txtSMTPServer.Text = "127.0.0.1"
+        Window.cmbDelayShutdown.SelectedItem = "3 Min"
+        Window.chkKeepNFO.Checked = True
+        Window.OK_Button.PerformClick()
+        Assert.IsFalse(Window.Visible)
+        Dim Stored As New MELDETRA.My.MySettings
+        Assert.AreEqual({"127.0.0.1", "secret", "3 Min", "True", "True"}, {Stored.POP3Server, Stored.POP3PassWord, Stored.ShutdownDelay, CStr(Stored.KeepNFO), CStr(Stored.EnableMailChecker)})
+        Settings.EnableMailChecker = False
+        Main.tmrMailChecker.Enabled = False
+    End Sub
+
+    <Test()> _
+    Public Sub ShutdownAfterTheQueueCountsDownOrShutsDownAtOnce()
+        Dim StubLog As String = Path.Combine(TestFiles.NewFolder("shutdown"), "stubs.log")
+        Environment.SetEnvironmentVariable("MELDETRA_STUB_LOG", StubLog)
+        Settings.ShutdownComputer = True
+        Settings.ShutdownDelay = "1 Min"
+        Settings.DoNotAskShutdown = False
+        Main.ListViewPar2Files.Items.Clear()
+        Main.btnGo.Enabled = True
+        Main.btnGo.PerformClick()
+        Dim Shutdown As frmShutdown = MELDETRA.My.MyProject.Forms.frmShutdown
+        Pump(1.5)
+        StringAssert.StartsWith("Shutdown (0:5", Shutdown.btnShutdown.Text)
+        Shutdown.chkDoNotPromptAgain.Checked = True
+        Shutdown.btnCancelShutdown.PerformClick()
+        Assert.IsFalse(File.Exists(StubLog))
+        Assert.IsTrue(Settings.DoNotAskShutdown)
+
+        ShowMain()
+        Main.btnGo.Enabled = True
+        Main.btnGo.PerformClick()
+        Pump(0.5)
+        Assert.AreEqual("shutdown -s -f -t 0", File.ReadAllText(StubLog).Trim)
+        Settings.ShutdownComputer = False
+        ShowMain()
     End Sub
 End Class

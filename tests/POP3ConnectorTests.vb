@@ -21,22 +21,24 @@ Public Class POP3ConnectorTests
             Items.Add(Item)
         Next
         Assert.AreEqual(2, Items.Count)
-        Assert.AreEqual(TestFiles.PlainMail("Something else").Length, Items(1).Size)
+        ' The mailbox lists the messages in no fixed order.
+        Dim Request As POP3MessageListItem = Items.Find(Function(Item) Item.Size <> TestFiles.PlainMail("Something else").Length)
+        Dim Other As POP3MessageListItem = Items.Find(Function(Item) Item.Size = TestFiles.PlainMail("Something else").Length)
+        Assert.AreEqual("Something else", Connector.GetMessage(Other.MessageId, POP3Connector.POP3Connector.StreamType.InMemoryStream).Subject)
 
         For Each Kind As POP3Connector.POP3Connector.StreamType In {POP3Connector.POP3Connector.StreamType.InMemoryStream, POP3Connector.POP3Connector.StreamType.FileStream}
-            Dim Request As POP3Email = Connector.GetMessage(Items(0).MessageId, Kind)
-            Assert.AreEqual("MELDETRA:NZB", Request.Subject)
-            Assert.AreEqual("Requester <requester@example.org>", Request.From)
-            Assert.AreEqual("meldetra@example.org", Request.To)
-            Assert.AreEqual("Please fetch this.", CType(Request.Messages(0), POP3Message).Content)
-            Assert.AreEqual("test.nzb", Request.POP3Attachments(0).Name)
-            Assert.AreEqual(Nzb, File.ReadAllBytes(Request.POP3Attachments(0).Filename))
+            Dim Mail As POP3Email = Connector.GetMessage(Request.MessageId, Kind)
+            Assert.AreEqual("MELDETRA:NZB", Mail.Subject)
+            Assert.AreEqual("Requester <requester@example.org>", Mail.From)
+            Assert.AreEqual("meldetra@example.org", Mail.To)
+            Assert.AreEqual("Please fetch this.", CType(Mail.Messages(0), POP3Message).Content)
+            Assert.AreEqual("test.nzb", Mail.POP3Attachments(0).Name)
+            Assert.AreEqual(Nzb, File.ReadAllBytes(Mail.POP3Attachments(0).Filename))
         Next
-        Assert.AreEqual("Something else", Connector.GetMessage(Items(1).MessageId, POP3Connector.POP3Connector.StreamType.InMemoryStream).Subject)
 
-        Connector.Delete(Items(0).MessageId)
+        Connector.Delete(Request.MessageId)
         Connector.Close()
-        Assert.AreEqual(1, TestFiles.MailCount())
+        Assert.AreEqual(1, TestFiles.MailCount(1))
     End Sub
 
     <Test()> _

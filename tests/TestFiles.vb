@@ -18,8 +18,16 @@ Module TestFiles
         File.WriteAllText(MailFolder & "/Maildir/new/" & Guid.NewGuid.ToString("N"), Text.Replace(vbCrLf, vbLf))
     End Sub
 
-    Public Function MailCount() As Integer
-        Return Directory.GetFiles(MailFolder & "/Maildir/new").Length + Directory.GetFiles(MailFolder & "/Maildir/cur").Length
+    ''' <summary>
+    ''' The number of messages in the mailbox, once it is Expected or after 5 seconds: the server
+    ''' deletes messages when the session has ended.
+    ''' </summary>
+    Public Function MailCount(ByVal Expected As Integer) As Integer
+        Dim Until As Date = Now.AddSeconds(5)
+        Do
+            MailCount = Directory.GetFiles(MailFolder & "/Maildir/new").Length + Directory.GetFiles(MailFolder & "/Maildir/cur").Length
+            Threading.Thread.Sleep(100)
+        Loop Until MailCount = Expected Or Now > Until
     End Function
 
     ''' <summary>
