@@ -33,6 +33,8 @@ Public Class frmMain
                 ListViewItemPar.SubItems.Add("0")
                 ListViewItemPar.Checked = True
                 ListViewPar2Files.Items.Add(ListViewItemPar)
+                ' Windows raises ItemChecked for an item added checked, which starts this timer; Mono does not.
+                tmrActivateGoButton.Enabled = True
 
             End If
         End If

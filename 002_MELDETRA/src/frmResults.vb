@@ -71,16 +71,16 @@ Public Class frmResults
     Private Sub document_PrintPage(sender As Object, e As PrintPageEventArgs) Handles docToPrint.PrintPage
         Dim lviItem As ListViewItem
         Dim strText As String = "Parsets verified and extracted:" & vbNewLine & vbNewLine
-        strText &= "Parsets finished"
+        strText &= "Parsets finished" & vbNewLine
 
         For Each lviItem In ListViewResults.Groups.Item("ResultsOK").Items
-            strText &= lviItem.Text
+            strText &= lviItem.Text & vbNewLine
         Next
 
-        strText &= "Parsets needing attention"
+        strText &= vbNewLine & "Parsets needing attention" & vbNewLine
 
         For Each lviItem In ListViewResults.Groups.Item("ResultsNOK").Items
-            strText &= lviItem.Text
+            strText &= lviItem.Text & vbNewLine
         Next
 
         Dim fontText As New System.Drawing.Font("Arial", 35, FontStyle.Regular)
