@@ -251,4 +251,88 @@ Public Class MELDETRATests
         Settings.ShutdownComputer = False
         ShowMain()
     End Sub
+
+    ''' <summary>
+    ''' Clicks the button Choice of the next window titled Caption, such as a message box, once shown
+    ''' </summary>
+    Private Sub Answer(ByVal Caption As String, ByVal Choice As String)
+        Dim Clicker As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler Clicker.Tick, Sub()
+                                     For Each Dialog As Form In Application.OpenForms
+                                         If Dialog.Text = Caption Then
+                                             Clicker.Enabled = False
+                                             FindButton(Dialog, Choice).PerformClick()
+                                             Exit For
+                                         End If
+                                     Next
+                                 End Sub
+    End Sub
+
+    Private Function FindButton(ByVal Parent As Control, ByVal Text As String) As Button
+        For Each Child As Control In Parent.Controls
+            If TypeOf Child Is Button AndAlso Child.Text.Replace("&", "") = Text Then Return CType(Child, Button)
+            FindButton = FindButton(Child, Text)
+            If FindButton IsNot Nothing Then Exit Function
+        Next
+        Return Nothing
+    End Function
+
+    <Test()> _
+    Public Sub SetMenuRepairsDeletesAndClears()
+        Dim Folder As String = ShowSet("menu", 30)
+        Main.ListViewPar2Files.Items.Clear()
+        Main.SearchForPar2SetsInFolder(Folder)
+        Row("show").Selected = True
+        Answer("Delete Parset?", "Yes")
+        Main.mnuDeletePar2Set.PerformClick()
+        Assert.IsNull(Row("show"))
+
+        Main.SearchForPar2SetsInFolder(Folder)
+        Row("show").Selected = True
+        Main.mnuManualyRepairSet.PerformClick()
+        Assert.AreEqual("TotalOK", Row("show").ImageKey)
+        Assert.IsTrue(File.Exists(Path.Combine(Folder, "show", "a.txt")))
+        Row("show").Selected = True
+        Answer("Delete Parset?", "Yes")
+        Main.mnuDeletePar2Set.PerformClick()
+        Assert.AreEqual(0, Main.ListViewRarFiles.Items.Count)
+
+        Main.SearchForPar2SetsInFolder(Folder)
+        Answer("Clear list?", "Yes")
+        Main.ClearListToolStripMenuItem.PerformClick()
+        Assert.AreEqual(0, Main.ListViewPar2Files.Items.Count)
+    End Sub
+
+    <Test()> _
+    Public Sub MinimizingHidesToTrayAndExitAsksFirst()
+        Main.WindowState = FormWindowState.Minimized
+        Pump(1)
+        Assert.IsFalse(Main.Visible)
+        Assert.IsTrue(Main.tmrTray.Enabled)
+        Main.Dispose()
+        ShowMain()
+        Answer("Quit MELDETRA?", "No")
+        Main.ExitToolStripMenuItem.PerformClick()
+        Assert.IsTrue(Main.Visible)
+    End Sub
+
+    <Test()> _
+    Public Sub HelpMenuOpensAboutDonateUpdaterAndSite()
+        Dim StubLog As String = Path.Combine(TestFiles.NewFolder("help"), "stubs.log")
+        Environment.SetEnvironmentVariable("MELDETRA_STUB_LOG", StubLog)
+        Main.InfoToolStripMenuItem.PerformClick()
+        Assert.IsTrue(MELDETRA.My.MyProject.Forms.frmAboutBox.Visible)
+        MELDETRA.My.MyProject.Forms.frmAboutBox.OK_Button.PerformClick()
+        Answer("Donate", "Close")
+        Main.DonateToolStripMenuItem1.PerformClick()
+
+        Settings.AutoUpdate = False
+        Main.CheckForUpdatesToolStripMenuItem.PerformClick()
+        Settings.AutoUpdate = True
+        Main.CheckForUpdatesToolStripMenuItem.PerformClick()
+        Main.GotoTheMELDETRASiteToolStripMenuItem.PerformClick()
+        Pump(1)
+        Assert.AreEqual({"MELDETRA Updater.exe", "xdg-open http://meldetra.example/"}, File.ReadAllLines(StubLog).Select(Function(Line) Line.Trim).ToArray)
+        Settings.AutoUpdate = False
+    End Sub
 End Class
