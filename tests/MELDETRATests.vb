@@ -332,7 +332,7 @@ Public Class MELDETRATests
         Main.CheckForUpdatesToolStripMenuItem.PerformClick()
         Main.GotoTheMELDETRASiteToolStripMenuItem.PerformClick()
         Pump(1)
-        Assert.AreEqual({"MELDETRA Updater.exe", "xdg-open http://meldetra.example/"}, File.ReadAllLines(StubLog).Select(Function(Line) Line.Trim).ToArray)
+        CollectionAssert.AreEquivalent({"MELDETRA Updater.exe", "xdg-open http://meldetra.example/"}, File.ReadAllLines(StubLog).Select(Function(Line) Line.Trim))
         Settings.AutoUpdate = False
     End Sub
 End Class

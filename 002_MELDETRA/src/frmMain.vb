@@ -714,7 +714,9 @@ Public Class frmMain
 
         ' Minimizing hides the window to the tray and starts tmrTray. Restoring hides the tray
         ' icon and stops the timer.
-        If Me.WindowState = FormWindowState.Minimized Then
+        ' Mono raises Resize, still minimized, when the window is shown again from the tray; a
+        ' window already in the tray is not hidden again.
+        If Me.WindowState = FormWindowState.Minimized And Not tmrTray.Enabled Then
             tmrTray.Enabled = True
             NotifyIcon.Text = "MELDETRA Usenet Automation"
             Me.Hide()
