@@ -23,7 +23,12 @@ mail_location = maildir:$mail/Maildir
 log_path = $mail/dovecot.log
 CONF
 echo "meldetra:{PLAIN}secret:65534:65534::$mail" > $mail/users
-pkill dovecot; while pgrep dovecot >/dev/null; do sleep 0.2; done; dovecot -c $mail/dovecot.conf
-pgrep -f "aiosmtpd" >/dev/null || (cd $mail/smtp && nohup /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:25 -c aiosmtpd.handlers.Mailbox $mail/smtp/box > $mail/smtp.log 2>&1 &)
+# Only the dovecot this script started (the pid in its base_dir) is stopped before it starts again.
+pid=$(cat $mail/run/master.pid 2>/dev/null) && kill $pid 2>/dev/null && while kill -0 $pid 2>/dev/null; do sleep 0.2; done
+# Both servers start with every stream redirected, so that neither holds the caller's pipe open.
+dovecot -c $mail/dovecot.conf < /dev/null > /dev/null 2>> $mail/dovecot.log
+if ! pgrep -f aiosmtpd >/dev/null; then
+  nohup /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:25 -c aiosmtpd.handlers.Mailbox $mail/smtp/box < /dev/null > $mail/smtp.log 2>&1 &
+fi
 for i in $(seq 20); do (exec 3<>/dev/tcp/127.0.0.1/110) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/25) 2>/dev/null && exit 0; sleep 0.5; done
 echo "servers did not start"; exit 1
