@@ -98,31 +98,34 @@ Public Class MELDETRATests
         Assert.AreEqual({"1", "1", "0", "2"}, {Main.lblOk.Text.Trim, Main.lblDamaged.Text.Trim, Main.lblMissing.Text.Trim, Main.lblTotal.Text.Trim})
     End Sub
 
+    ''' <summary>
+    ''' One run of a set beyond repair (listed first, with RAR files) and a set without archive
+    ''' </summary>
     <Test()> _
     Public Sub GoMarksASetBeyondRepairAndMovesASetWithoutArchive()
         Dim Folder As String = ShowSet("broken", 5)
         File.WriteAllBytes(Path.Combine(Folder, "show.r00"), New Byte(99) {})
+        Dim Docs As String = TestFiles.NewFolder("docs")
+        File.WriteAllText(Path.Combine(Docs, "docs.txt"), New String("d"c, 5000))
+        TestFiles.CreatePar2(Docs, "docs", 40, "docs.txt")
+        Settings.DeletePar2Files = True
         Settings.ExtractInDifferentPathThenSource = True
         Settings.ExtractPath = TestFiles.NewFolder("extracted")
         Main.ListViewPar2Files.Items.Clear()
         Main.SearchForPar2SetsInFolder(Folder)
+        Main.SearchForPar2SetsInFolder(Docs)
         Main.btnGo.Enabled = True
         Main.btnGo.PerformClick()
+
         Assert.AreEqual("Repair needed", Row("show").SubItems(1).Text)
         StringAssert.IsMatch("^You need \d+ more recovery blocks to be able to repair\.$", Row("show").SubItems(3).Text)
         Assert.IsFalse(File.Exists(Path.Combine(Settings.ExtractPath, "show", "a.txt")))
-        Dim Results As frmResults = MELDETRA.My.MyProject.Forms.frmResults
-        StringAssert.StartsWith("show (You need", Results.ListViewResults.Groups("ResultsNOK").Items(0).Text)
-
-        Folder = TestFiles.NewFolder("docs")
-        File.WriteAllText(Path.Combine(Folder, "docs.txt"), New String("d"c, 5000))
-        TestFiles.CreatePar2(Folder, "docs", 40, "docs.txt")
-        Main.ListViewPar2Files.Items.Clear()
-        Main.SearchForPar2SetsInFolder(Folder)
-        Main.btnGo.Enabled = True
-        Main.btnGo.PerformClick()
         Assert.AreEqual("TotalOK", Row("docs").ImageKey)
         Assert.AreEqual(New String("d"c, 5000), File.ReadAllText(Path.Combine(Settings.ExtractPath, "docs", "docs.txt")))
+        Assert.AreEqual(0, Directory.GetFiles(Docs).Length)
+        Dim Results As frmResults = MELDETRA.My.MyProject.Forms.frmResults
+        StringAssert.IsMatch("^show \(You need \d+ more recovery blocks to be able to repair\.\)$", Results.ListViewResults.Groups("ResultsNOK").Items(0).Text)
+        Assert.AreEqual("docs", Results.ListViewResults.Groups("ResultsOK").Items(0).Text)
     End Sub
 
     <Test()> _

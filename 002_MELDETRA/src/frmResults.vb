@@ -34,9 +34,9 @@ Public Class frmResults
                 Case "TotalOK", "ParOk"
                     ItemAddedOrExisting.Group = GroupOK
                 Case "TotalNOK", "ParNok"
-                    ' Item must carry at least four subitems; the fourth one's text is appended on
-                    ' every failed report, including to a reused row.
-                    ItemAddedOrExisting.Text &= " (" & Item.SubItems.Item(3).Text & ")"
+                    ' Item must carry at least four subitems; the fourth one's text is appended
+                    ' once, when the row is added.
+                    If SearchedItem Is Nothing Then ItemAddedOrExisting.Text &= " (" & Item.SubItems.Item(3).Text & ")"
                     ItemAddedOrExisting.Group = GroupNOK
             End Select
         End If

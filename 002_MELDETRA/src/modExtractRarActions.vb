@@ -46,12 +46,15 @@ Module modExtractRarActions
 
     End Sub
 
-    Public Function ExtractionNeeded() As Boolean
+    Public Function ExtractionNeeded(ByVal ParSet As String) As Boolean
         Dim blnReturn As Boolean = False
         Dim FileData As IO.FileInfo
         Dim ItemListViewRarFiles As ListViewItem
+        ' Only the files listed in the set's own group decide.
+        Dim ParGroup As ListViewGroup = frmMain.ListViewRarFiles.Groups(ParSet)
+        If ParGroup Is Nothing Then Return False
 
-        For Each ItemListViewRarFiles In frmMain.ListViewRarFiles.Items
+        For Each ItemListViewRarFiles In ParGroup.Items
             FileData = My.Computer.FileSystem.GetFileInfo(ItemListViewRarFiles.Text)
 
             ' Only the first three characters are compared, so ".rar" and ".r01" both match.

@@ -62,7 +62,7 @@ Module modParandRarActions
                 End If
                 MakeExtractionFolder(strTargetRarFolder)
 
-                If ExtractionNeeded() Then
+                If ExtractionNeeded(ParSet) Then
                     AddLogEntry("Extraction process for: " & ParSet & " started at: " & TimeString, "EXTRACTSTARTED", ParSet)
                     If frmMain.FileSystemWatcher.EnableRaisingEvents Then
                         frmMain.ToggleFileWatchSystem(False)
@@ -71,13 +71,9 @@ Module modParandRarActions
                     If ExtractRarFiles(ParFile, ParSet, strTargetRarFolder, ParListViewItem) Then
                         AddLogEntry("Extraction process for: " & ParSet & " successfully ended at: " & TimeString, "EXTRACTSUCCESEND", ParSet)
                         ParListViewItem.ImageKey = "TotalOK"
-                        ' Dropping the last 5 characters removes ".par2", then the folder prefix
-                        ' is stripped. For example, "C:\dl\set.par2" becomes "set", the base name
-                        ' used for deletion.
-                        Dim Par2FileName As String = Replace(Mid(ParFile, 1, Len(ParFile) - 5), GetFolderNameFromFile(ParFile) & IO.Path.DirectorySeparatorChar, "", Compare:=CompareMethod.Text)
                         If My.Settings.DeletePar2Files Then
                             AddLogEntry("Par2 files for: " & ParSet & " deleted!", "DELETEPAR2FILES", ParSet)
-                            DeletePar2Files(Par2FileName, GetFolderNameFromFile(ParFile))
+                            DeletePar2Files(ParSet, GetFolderNameFromFile(ParFile))
                         End If
                         ' Source archives are only deleted after extraction reported success.
                         If My.Settings.DeleteRarFiles Then
@@ -101,10 +97,9 @@ Module modParandRarActions
                         Next
                     End If
 
-                    Dim Par2FileName As String = Replace(Mid(ParFile, 1, Len(ParFile) - 5), GetFolderNameFromFile(ParFile) & IO.Path.DirectorySeparatorChar, "", Compare:=CompareMethod.Text)
                     If My.Settings.DeletePar2Files Then
                         AddLogEntry("Par2 files for: " & ParSet & " deleted!", "DELETEPAR2FILES", ParSet)
-                        DeletePar2Files(Par2FileName, GetFolderNameFromFile(ParFile))
+                        DeletePar2Files(ParSet, GetFolderNameFromFile(ParFile))
                     End If
                     ParListViewItem.ImageKey = "TotalOK"
                 End If
