@@ -68,28 +68,45 @@ Public Class MELDETRATests
         Assert.AreEqual(2, Main.ListViewPar2Files.Items.Count)
     End Sub
 
+    ''' <summary>
+    ''' Run once deleting for good and once to the trash, which on Linux is the one in XDG_DATA_HOME
+    ''' </summary>
     <Test()> _
     Public Sub GoRepairsExtractsAndDeletesTheSet()
-        Dim Folder As String = ShowSet("go", 30)
-        Dim Damaged As Byte() = File.ReadAllBytes(Path.Combine(Folder, "show.r00"))
-        Damaged(200) = Damaged(200) Xor CByte(1)
-        File.WriteAllBytes(Path.Combine(Folder, "show.r00"), Damaged)
-        Settings.DeletePar2Files = True
-        Settings.DeleteRarFiles = True
-        Settings.KeepNFO = True
-        Settings.ExtractInDifferentPathThenSource = False
-        Main.ListViewPar2Files.Items.Clear()
-        Main.SearchForPar2SetsInFolder(Folder)
-        Main.btnGo.Enabled = True
-        Main.btnGo.PerformClick()
+        Dim Trash As String = TestFiles.NewFolder("data")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Trash)
+        Try
+            For Each ToTrash As Boolean In {False, True}
+                Dim Folder As String = ShowSet("go", 30)
+                Dim Damaged As Byte() = File.ReadAllBytes(Path.Combine(Folder, "show.r00"))
+                Damaged(200) = Damaged(200) Xor CByte(1)
+                File.WriteAllBytes(Path.Combine(Folder, "show.r00"), Damaged)
+                Settings.DeleteToTrashBin = ToTrash
+                Settings.DeletePar2Files = True
+                Settings.DeleteRarFiles = True
+                Settings.KeepNFO = True
+                Settings.ExtractInDifferentPathThenSource = False
+                Main.ListViewPar2Files.Items.Clear()
+                Main.SearchForPar2SetsInFolder(Folder)
+                Main.btnGo.Enabled = True
+                Main.btnGo.PerformClick()
 
-        Assert.AreEqual("TotalOK", Row("show").ImageKey)
-        Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "a.txt")), File.ReadAllBytes(Path.Combine(Folder, "show", "a.txt")))
-        Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "b.txt")), File.ReadAllBytes(Path.Combine(Folder, "show", "b.txt")))
-        Assert.AreEqual(0, Directory.GetFiles(Folder, "*.par2").Length + Directory.GetFiles(Folder, "show.r*").Length)
-        Assert.IsTrue(File.Exists(Path.Combine(Folder, "~SavedNFOs", "show.nfo")))
-        Assert.AreEqual({"show.r00", "show.rar"}, Main.ListViewRarFiles.Groups("show").Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).OrderBy(Function(Name) Name).ToArray)
-        Assert.IsNotNull(MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Groups("ResultsOK").Items.Cast(Of ListViewItem).FirstOrDefault(Function(Item) Item.Text = "show"))
+                Assert.AreEqual("TotalOK", Row("show").ImageKey)
+                Assert.IsFalse(Row("show").Checked)
+                Assert.IsTrue(Main.btnGo.Enabled)
+                Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "a.txt")), File.ReadAllBytes(Path.Combine(Folder, "show", "a.txt")))
+                Assert.AreEqual(File.ReadAllBytes(Path.Combine(Source, "b.txt")), File.ReadAllBytes(Path.Combine(Folder, "show", "b.txt")))
+                Assert.AreEqual(0, Directory.GetFiles(Folder, "*.par2").Length + Directory.GetFiles(Folder, "show.r*").Length)
+                Assert.AreEqual(ToTrash, File.Exists(Path.Combine(Trash, "Trash", "files", "show.r00")) And File.Exists(Path.Combine(Trash, "Trash", "files", "show.par2")))
+                Assert.IsTrue(File.Exists(Path.Combine(Folder, "~SavedNFOs", "show.nfo")))
+                Assert.AreEqual({"show.r00", "show.rar"}, Main.ListViewRarFiles.Groups("show").Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).OrderBy(Function(Name) Name).ToArray)
+                Assert.IsNotNull(MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Groups("ResultsOK").Items.Cast(Of ListViewItem).FirstOrDefault(Function(Item) Item.Text = "show"))
+            Next
+        Finally
+            ' Mono also keeps the settings file under XDG_DATA_HOME.
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", Nothing)
+            Settings.DeleteToTrashBin = False
+        End Try
         StringAssert.Contains("EXTRACTSUCCESEND", File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml")))
 
         Row("show").Focused = True

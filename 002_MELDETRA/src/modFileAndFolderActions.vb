@@ -281,7 +281,7 @@ Module modFileAndFolderActions
 
         For Each File In colParFiles
             If blnDeleteToRecycleBin = True Then
-                My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                DeleteToRecycleBin(File)
             Else
                 My.Computer.FileSystem.DeleteFile(File)
             End If
@@ -348,7 +348,7 @@ error_Renamed:
         For Each objListViewItem In objListViewGroup.Items
             frmMain.ToolStripStatusLabel.Text = "Deleting file: " & objListViewItem.Text
             If blnDeleteToRecycleBin = True Then
-                My.Computer.FileSystem.DeleteFile(SourceFolder & "\" & objListViewItem.Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                DeleteToRecycleBin(SourceFolder & "\" & objListViewItem.Text)
             Else
                 My.Computer.FileSystem.DeleteFile(SourceFolder & "\" & objListViewItem.Text)
             End If
@@ -360,12 +360,24 @@ error_Renamed:
         For Each File In colParFiles
             frmMain.ToolStripStatusLabel.Text = "Deleting file: " & File
             If blnDeleteToRecycleBin = True Then
-                My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                DeleteToRecycleBin(File)
             Else
                 My.Computer.FileSystem.DeleteFile(File)
             End If
         Next File
         frmMain.ToolStripStatusLabel.Text = ""
     End Function
+
+    ''' <summary>
+    ''' Mono's runtime fails the recycle bin delete, so on Linux the file is moved to the
+    ''' desktop's trash by gio.
+    ''' </summary>
+    Private Sub DeleteToRecycleBin(ByVal File As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("gio", "trash """ & Replace(File, "\", "/") & """").WaitForExit()
+        Else
+            My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        End If
+    End Sub
 
 End Module
