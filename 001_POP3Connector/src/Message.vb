@@ -13,10 +13,16 @@ Public Class POP3Message
 	Sub New(ByVal vstrHeader As String, ByVal vstrMessage As String, Optional ByVal vstrBoundry As String = "")
 		mstrRAWHeader = vstrHeader
 
-		' The header decides the decoding: a base64 body is decoded once here, so the stored
+		' The header decides the decoding: a base64 body is decoded once here, in the charset
+		' the header names (ISO-8859-1 where it names none or an unknown one), so the stored
 		' text and Content never hold base64.
 		If POP3Lib.GetEncodingType(vstrHeader) = "base64" Then
-			mstrRAWMessage = System.Text.Encoding.ASCII.GetString(POP3Lib.GetBase64EncodedString(vstrMessage))
+			Dim objEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+			Try
+				objEncoding = System.Text.Encoding.GetEncoding(POP3Lib.GetHeaderParameter(vstrHeader, "Content-Type", "charset"))
+			Catch ex As ArgumentException
+			End Try
+			mstrRAWMessage = objEncoding.GetString(POP3Lib.GetBase64EncodedString(vstrMessage))
 		Else
 			mstrRAWMessage = vstrMessage
 		End If

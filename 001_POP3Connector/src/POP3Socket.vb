@@ -129,14 +129,23 @@ Public Class POP3Socket
 				sw = New StreamWriter(obj_Temp)
 			End If
 
-			Do
-				intByteCnt = sckSocket.Receive(arrBuffer, arrBuffer.Length, 0)
-				strBuffer = System.Text.Encoding.ASCII.GetString(arrBuffer, 0, intByteCnt)
-				' An -ERR reply ends the read before anything from that chunk is written.
-				If strBuffer.StartsWith(STRERRORTERMINATOR) Then Exit Do
+			Try
+				Do
+					intByteCnt = sckSocket.Receive(arrBuffer, arrBuffer.Length, 0)
+					' The last characters of the previous chunk are kept, so a terminator split
+					' across two chunks is still seen.
+					strBuffer = Right(strBuffer, STRMSGTERMINATOR.Length - 1) & System.Text.Encoding.ASCII.GetString(arrBuffer, 0, intByteCnt)
+					' An -ERR reply or a closed connection ends the read before anything from that
+					' chunk is written.
+					If intByteCnt = 0 Or strBuffer.StartsWith(STRERRORTERMINATOR) Then Exit Do
 
-				sw.BaseStream.Write(arrBuffer, 0, intByteCnt)
-			Loop Until strBuffer.EndsWith(STRMSGTERMINATOR)
+					sw.BaseStream.Write(arrBuffer, 0, intByteCnt)
+				Loop Until strBuffer.EndsWith(STRMSGTERMINATOR)
+			Catch ex As Exception
+				' The stream, and with it temp.dat, is closed before the error goes to the caller.
+				obj_Temp.Close()
+				Throw
+			End Try
 			obj_Temp.Flush()
 			' Rewound so the caller reads from the start.
 			obj_Temp.Position = 0
