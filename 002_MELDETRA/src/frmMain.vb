@@ -15,11 +15,12 @@ Public Class frmMain
         ' Only .par2 files create a row. Further par2 files of the same set find the existing row
         ' and add nothing.
         If StrComp(FileData.Extension, ".par2", CompareMethod.Text) = 0 Then
-            ' FindItemWithText matches the first item whose text begins with ParSet, ignoring
-            ' case. Any listed set whose name starts with ParSet therefore counts as present.
-            ListViewItemPar = ListViewPar2Files.FindItemWithText(ParSet)
+            ' Each row is keyed by its set's name, so the lookup finds that set alone, ignoring
+            ' case, and not a set whose name begins with ParSet.
+            ListViewItemPar = ListViewPar2Files.Items(ParSet)
             If ListViewItemPar Is Nothing Then
                 ListViewItemPar = New ListViewItem(ParSet, "ParAlert")
+                ListViewItemPar.Name = ParSet
                 ' Sub-items by column: 1 status, 2 par2 path, 3 MissingBlocks (shown first in the
                 ' status bar), 4 missing, 5 damaged, 6 good, 7 total. UpdateStatusLabels reads
                 ' them by these indices. The trailing spaces widen the status column when it is
@@ -142,7 +143,7 @@ Public Class frmMain
     End Function
     Public Function GetListItemByNameFromPars(ByVal strSearchName As String) As ListViewItem
         On Error Resume Next
-        GetListItemByNameFromPars = ListViewPar2Files.FindItemWithText(strSearchName, False, 0)
+        GetListItemByNameFromPars = ListViewPar2Files.Items(strSearchName)
 
     End Function
     Public Function GetNumberOfItemsPerGroup(ByVal GroupName As String) As Integer
@@ -266,9 +267,9 @@ Public Class frmMain
         p.StartInfo.FileName = "MELDETRA Updater.exe"
         If My.Settings.AutoUpdate Then
             Try
-                ' A failed start of the updater is ignored.
                 p.Start()
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
 
             End Try
         End If
@@ -360,7 +361,7 @@ Public Class frmMain
                         TotalStatus.Clear()
                     Next
                 Else
-                    ListViewItemPar2Checked = ListViewPar2Files.FindItemWithText(ProcessItem)
+                    ListViewItemPar2Checked = ListViewPar2Files.Items(ProcessItem)
                     If ListViewItemPar2Checked IsNot Nothing Then
                         If ListViewItemPar2Checked.ImageKey <> "TotalOK" Then
                             If ListViewItemPar2Checked.ImageKey <> "ParOK" Then
@@ -376,7 +377,7 @@ Public Class frmMain
                     If Not bFileWatchMode Then
                         btnGo.Enabled = True
                         For Each ListViewItemPar As ListViewItem In ListViewPar2Files.Items
-                            frmResults.AddResultToListView(ParSet, ListViewItemPar)
+                            frmResults.AddResultToListView(ListViewItemPar.Text, ListViewItemPar)
                         Next
                     End If
                 End If
@@ -432,9 +433,9 @@ Public Class frmMain
             mnuStartFileWatch.Text = btnAutoSense.Text
             ToolStripStatusLabel.Text = "FileWatch started..."
             btnGo.Enabled = False
-            SearchForPar2SetsInFolder(strFilePath)
             ' Read again because the settings dialog above may have changed the path.
             strFilePath = My.Settings.FileWatchPath
+            SearchForPar2SetsInFolder(strFilePath)
             MapKiezenToolStripMenuItem.Enabled = False
             ' Replaces the designer's "*.par2" filter so rar volumes raise events too.
             FileSystemWatcher.Filter = "*.*"
@@ -448,6 +449,8 @@ Public Class frmMain
             ' Only file name changes are reported. Created therefore fires when the name appears,
             ' which can be before the content is fully written.
             FileSystemWatcher.NotifyFilter = IO.NotifyFilters.FileName
+            ' Removed first, so each start leaves one handler attached.
+            RemoveHandler FileSystemWatcher.Created, AddressOf OnChanged
             AddHandler FileSystemWatcher.Created, AddressOf OnChanged
             FileSystemWatcher.EnableRaisingEvents = True
 
@@ -654,7 +657,7 @@ Public Class frmMain
                             If Not CheckIfPar2ExeIsRunning(False) Then
                                 AddListViewItemToParListView(ParSet, FileData)
                                 Call StartProcessingParList(ParSet)
-                                Call UpdateStatusLabels(ParSet, ListViewItemPar)
+                                Call UpdateStatusLabels(ParSet, GetListItemByNameFromPars(ParSet))
                                 AddLogEntry("FileWatch detected incomming file: " & FileData.Name, "FILE", ParSet)
 
                             End If
@@ -958,6 +961,11 @@ Public Class frmMain
             FileCollection = New Collection
             FileQueue = New Collection(Of IO.FileInfo)
             If btnAutoSense.Text = "Start FileWatch" Then
+                ' Asked first: answered No, nothing is started.
+                If ListViewPar2Files.Items.Count <> 0 Then
+                    ConfirmAutoSensing = MsgBox("By turning on the FileWatch system, your current list of Parsets will be deleted!" & vbCrLf & vbCrLf & "Do you want to turn on FileWatch?", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Turn on FileWatch?")
+                    If ConfirmAutoSensing <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                End If
                 tmrKeepFileWatchAlive.Enabled = True
                 MapKiezenToolStripMenuItem.Enabled = False
                 AlgemeenToolStripMenuItem.Enabled = False
@@ -969,13 +977,10 @@ Public Class frmMain
                 btnGo.Enabled = False
                 tmrFileWatch.Enabled = True
                 If ListViewPar2Files.Items.Count <> 0 Then
-                    ConfirmAutoSensing = MsgBox("By turning on the FileWatch system, your current list of Parsets will be deleted!" & vbCrLf & vbCrLf & "Do you want to turn on FileWatch?", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Turn on FileWatch?")
-                    If ConfirmAutoSensing = Windows.Forms.DialogResult.Yes Then
-                        ListViewPar2Files.Items.Clear()
-                        ListViewRarFiles.Items.Clear()
-                        ToggleFileWatchSystem(True)
-                        Call StartProcessingParList()
-                    End If
+                    ListViewPar2Files.Items.Clear()
+                    ListViewRarFiles.Items.Clear()
+                    ToggleFileWatchSystem(True)
+                    Call StartProcessingParList()
                 Else
                     ListViewPar2Files.CheckBoxes = False
                     ToggleFileWatchSystem(True)
@@ -1105,9 +1110,9 @@ Public Class frmMain
             Case Else
                 TickerTimes = 30
         End Select
-        ' The check runs when the tick counter equals TickerTimes exactly. Both are reset, and
-        ' TickerTimes is worked out again on the next tick.
-        If iCurrentTicks = TickerTimes Then
+        ' The check runs once the tick counter reaches TickerTimes, also after a shorter interval
+        ' was chosen. Both are reset, and TickerTimes is worked out again on the next tick.
+        If iCurrentTicks >= TickerTimes Then
             TickerTimes = 0
             iCurrentTicks = 0
             frmNzbEmail.CheckMailForNzb()

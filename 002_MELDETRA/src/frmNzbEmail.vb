@@ -47,10 +47,11 @@ Public Class frmNzbEmail
                 Me.Close()
             End If
 
-            objPOP3.Close()
-
         Catch MyException As Exception
             MsgBox(MyException.Message, MsgBoxStyle.Critical)
+        Finally
+            ' The session ends also after an error, so the server is not left connected.
+            objPOP3.Close()
         End Try
     End Sub
 
@@ -101,22 +102,27 @@ Public Class frmNzbEmail
                         lsvAttachements.Columns.Item(1).Width = -1
 
                         strBody &= "Description: " & NzbClass.Subject & vbCrLf & "Name: '" & Attachement.Name & "' (Containing: " & NzbClass.Count & " files)" & vbCrLf & "File: '" & Attachement.FileReference & "'" & vbCrLf & vbCrLf
-
-                        SMTP.SendMail(vobjPOP3Email.From, vobjPOP3Email.To, "Action received: " & vobjPOP3Email.Subject, _
-                                      "Youre request has been received:" & vbCrLf & vbCrLf & _
-                                      "The following NZB files wil be processed:" & vbCrLf & vbCrLf & _
-                                      strBody)
-                        Execute()
-
-                        frmMain.ToolStripStatusLabel.Text = ""
                     End If
                 Catch ex As Exception
-
+                    ' A failing attachment ends the message: the caller shows the error and keeps
+                    ' the message on the server.
+                    Throw
                 End Try
 
             Next
 
+            ' One confirmation lists every NZB file of the message, then each is opened.
+            If strBody <> "" Then
+                SMTP.SendMail(vobjPOP3Email.From, vobjPOP3Email.To, "Action received: " & vobjPOP3Email.Subject, _
+                              "Youre request has been received:" & vbCrLf & vbCrLf & _
+                              "The following NZB files wil be processed:" & vbCrLf & vbCrLf & _
+                              strBody)
+                Execute()
+
+                frmMain.ToolStripStatusLabel.Text = ""
+            End If
         Catch MyException As Exception
+            Throw
         End Try
     End Sub
 
@@ -126,6 +132,8 @@ Public Class frmNzbEmail
         For Each Attachement In AttachementCollection
             ExecuteNzbFile(Attachement.FileReference)
         Next
+        ' Opened once: the next message's files are collected anew.
+        AttachementCollection.Clear()
 
     End Sub
 

@@ -17,15 +17,15 @@ Public Class frmResults
         ' These names must match the group Name values set in the designer.
         Dim GroupOK As ListViewGroup = ListViewResults.Groups("ResultsOK")
         Dim GroupNOK As ListViewGroup = ListViewResults.Groups("ResultsNOK")
-        ' FindItemWithText matches the first item whose text begins with Item.Text, so a repeated
-        ' report reuses that row instead of adding a second one.
-        Dim SearchedItem As ListViewItem = ListViewResults.FindItemWithText(Item.Text)
+        ' Each row is keyed by its set's name, so a repeated report reuses that row instead of
+        ' adding a second one, and a set whose name begins another's gets a row of its own.
+        Dim SearchedItem As ListViewItem = ListViewResults.Items(Item.Text)
         Dim ItemAddedOrExisting As ListViewItem
 
         ' Items keyed "ParAlert" are never shown.
         If Item.ImageKey <> "ParAlert" Then
             If SearchedItem Is Nothing Then
-                ItemAddedOrExisting = ListViewResults.Items.Add(Item.Text, Item.ImageKey)
+                ItemAddedOrExisting = ListViewResults.Items.Add(Item.Text, Item.Text, Item.ImageKey)
             Else
                 ItemAddedOrExisting = SearchedItem
             End If
@@ -85,5 +85,6 @@ Public Class frmResults
 
         Dim fontText As New System.Drawing.Font("Arial", 35, FontStyle.Regular)
         e.Graphics.DrawString(strText, fontText, Brushes.Black, 10, 10)
+        fontText.Dispose()
     End Sub
 End Class

@@ -8,6 +8,8 @@ Public Class frmSettings
     ''' </summary>
     Public Sub SaveSettings()
         modGlobals.bError = False
+        ' Marks of an earlier attempt are cleared, so only the fields still wrong are marked.
+        Me.SettingsErrorProvider.Clear()
 
         If Me.chkMailChecker.Checked Then
             If Me.txtPOP3Server.Text = "" Then
@@ -21,6 +23,10 @@ Public Class frmSettings
             ElseIf (Me.txtPOP3Password.Text = "") Then
                 Me.SettingsErrorProvider.SetIconAlignment(Me.txtPOP3Password, System.Windows.Forms.ErrorIconAlignment.MiddleLeft)
                 Me.SettingsErrorProvider.SetError(Me.txtPOP3Password, "If mailchecker is enabled, the password cannot be empty...")
+                modGlobals.bError = True
+            ElseIf (Me.txtSMTPServer.Text = "") Then
+                Me.SettingsErrorProvider.SetIconAlignment(Me.txtSMTPServer, System.Windows.Forms.ErrorIconAlignment.MiddleLeft)
+                Me.SettingsErrorProvider.SetError(Me.txtSMTPServer, "If mailchecker is enabled, the SMTP server cannot be empty...")
                 modGlobals.bError = True
             End If
         End If
@@ -104,18 +110,20 @@ Public Class frmSettings
                 modGlobals.bError = True
             End If
             Me.txtSMTPServer.Text = My.Settings.SMTPServer
-            ' A missing SMTP server counts as an error here, but SaveSettings does not check it.
+            ' A missing SMTP server counts as an error here, as it does in SaveSettings.
             If Me.txtSMTPServer.Text = "" Then
                 modGlobals.bError = True
             End If
             Me.cmbPOP3CheckInterval.SelectedItem = My.Settings.POP3CheckInterval
-            If Me.chkMailChecker.Checked = False Then
-                frmMain.StripMailCheckStatus.Text = "Mail checker disabled..."
-            End If
             ' The mail timer is started only when every mail field was present.
             If Not bError Then
                 frmMain.tmrMailChecker.Enabled = Me.chkMailChecker.Checked
             End If
+        End If
+        ' A disabled mail checker stops the mail timer.
+        If Me.chkMailChecker.Checked = False Then
+            frmMain.StripMailCheckStatus.Text = "Mail checker disabled..."
+            frmMain.tmrMailChecker.Enabled = False
         End If
     End Sub
 
@@ -150,31 +158,33 @@ Public Class frmSettings
     Private Sub btnBrowseExtractFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseExtractFolder.Click
         Me.ExtractPathBrowseDialog.SelectedPath = My.Settings.LastPath
         Me.ExtractPathBrowseDialog.ShowNewFolderButton = True
-        Me.ExtractPathBrowseDialog.ShowDialog()
-        Me.txtExtractPath.Text = ExtractPathBrowseDialog.SelectedPath()
+        ' Cancel leaves the path as it was.
+        If Me.ExtractPathBrowseDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Me.txtExtractPath.Text = ExtractPathBrowseDialog.SelectedPath()
+        End If
     End Sub
 
     Private Sub btnBrowseFileWatchPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseFileWatchPath.Click
         Me.ExtractPathBrowseDialog.SelectedPath = My.Settings.LastPath
         Me.ExtractPathBrowseDialog.ShowNewFolderButton = True
-        Me.ExtractPathBrowseDialog.ShowDialog()
-        Me.txtFileWatchPath.Text = ExtractPathBrowseDialog.SelectedPath()
+        If Me.ExtractPathBrowseDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Me.txtFileWatchPath.Text = ExtractPathBrowseDialog.SelectedPath()
+        End If
     End Sub
 
     Private Sub cmbLanguage_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmbLanguage.MouseClick
         bLanguageChanged = True
-        frmMain.ErrorProviderMain.SetIconAlignment(lblRestartWarning, System.Windows.Forms.ErrorIconAlignment.MiddleLeft)
+        SettingsErrorProvider.SetIconAlignment(lblRestartWarning, System.Windows.Forms.ErrorIconAlignment.MiddleLeft)
         SettingsErrorProvider.SetError(lblRestartWarning, "Wijzigingen worden pas van kracht nadat de applicatie opnieuw is gestart!")
         lblRestartWarning.Visible = True
     End Sub
 
     Private Sub txtExtractPath_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExtractPath.LostFocus
-        ' An empty path is allowed. A path that does not exist is cleared and focus is returned so
-        ' it can be re-entered.
+        ' An empty path is allowed. A path that does not exist, or is no valid path, is cleared and
+        ' focus is returned so it can be re-entered.
         If Not Me.txtExtractPath.Text = "" Then
-            Dim FolderInfo As System.IO.DirectoryInfo = My.Computer.FileSystem.GetDirectoryInfo(Me.txtExtractPath.Text)
-            If Not FolderInfo.Exists Then
-                MsgBox("The path you entered: " & FolderInfo.FullName & " could not be found, please try again!", MsgBoxStyle.Critical, "Invalid path")
+            If Not My.Computer.FileSystem.DirectoryExists(Me.txtExtractPath.Text) Then
+                MsgBox("The path you entered: " & Me.txtExtractPath.Text & " could not be found, please try again!", MsgBoxStyle.Critical, "Invalid path")
                 Me.txtExtractPath.Clear()
                 Me.txtExtractPath.Focus()
             End If

@@ -23,6 +23,9 @@ Module modExtractRarActions
             ExtractRarFiles = False
         End If
 
+        ' Detached again, so the next extraction does not raise it twice.
+        RemoveHandler Decompressor.Unpacking, AddressOf InProgress
+
         ' Set whether or not UnPackAll succeeded.
         Call ChangeParStatusSubItem(ParListViewItem, "Finished")
     End Function

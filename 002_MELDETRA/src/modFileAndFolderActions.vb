@@ -254,10 +254,9 @@ Module modFileAndFolderActions
                     Dim filename As String = Mid(RarFile, 1, Len(RarFile) - 4) & ".r0" & i
 
                     FileData = My.Computer.FileSystem.GetFileInfo(filename)
-                    If i = 3 And FileData.Exists = False Then
-                        i = 1
-                        filename = Mid(RarFile, 1, Len(RarFile) - 4) & ".r00" & i
-                    End If
+                    ' When none of ".r00" to ".r03" exists, Nothing is returned, as
+                    ' CheckIfFileExists does.
+                    If i = 3 And FileData.Exists = False Then Exit Function
 
                 Loop
 
@@ -366,6 +365,7 @@ error_Renamed:
             End If
         Next File
         frmMain.ToolStripStatusLabel.Text = ""
+        DeleteRarFiles = True
     End Function
 
     ''' <summary>

@@ -108,6 +108,7 @@ Module modFileWatchFunctions
             End While
             PP2Process.WaitForExit()
         End If
+        PP2Process.Dispose()
         frmMain.Cursor = Cursors.Default
         frmMain.btnProcessManipulation.Visible = False
     End Sub

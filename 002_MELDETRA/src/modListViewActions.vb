@@ -55,7 +55,7 @@ Module modListViewActions
         ' Default for Target lines that match no known ending.
         Dim strFilestatus As String = "Busy"
         If Line.StartsWith("Target:") Then
-            If Line.EndsWith("found.") Then
+            If Line.EndsWith(" - found.") Then
                 strFilestatus = "Good"
                 OkStatus.Text = CStr(OkStatus.Count + 1)
                 AddLogEntry("File found: " & Rarfilename & " status is: 'good'", "FILE", ParSet)
@@ -64,8 +64,7 @@ Module modListViewActions
                 strFilestatus = "Bad"
                 MissingStatus.Text = CStr(MissingStatus.Count + 1)
             End If
-            ' This test comes after the "found." test, so a line ending "no data found." finishes
-            ' as Busy.
+            ' A line ending "no data found." is not taken for " - found." and finishes as Busy.
             If Line.EndsWith("damaged.") Or Line.EndsWith("no data found.") Then
                 strFilestatus = "Busy"
                 DamageStatus.Text = CStr(DamageStatus.Count + 1)

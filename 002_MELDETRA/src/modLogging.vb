@@ -13,8 +13,7 @@ Module modLogging
         Dim doc As New XmlDocument
         doc.XmlResolver = Nothing
         Dim LogFile As FileInfo
-        ' The relative name resolves against the current directory, while saving uses
-        ' Application.StartupPath. They are the same file only when those folders match.
+        ' Callers pass the log beside the program, the file that saving writes.
         LogFile = My.Computer.FileSystem.GetFileInfo(XML)
         If Not LogFile.Exists Then
             'No Xml file? Create a new DOM
@@ -31,7 +30,7 @@ Module modLogging
     Public Sub ClearAllXmlEntrys()
         Dim doc As New XmlDocument
         Dim root As XmlElement
-        doc = LoadDomDocument("XMLLog.xml")
+        doc = LoadDomDocument(Application.StartupPath & "\XMLLog.xml")
         root = doc.SelectSingleNode( _
           "//LOGGING")
         ' RemoveAll drops both the children and the attributes, leaving an empty LOGGING element.
@@ -60,7 +59,7 @@ Module modLogging
         ' Type, upper-cased, must be a valid element name such as INFO or FILE.
         On Error Resume Next
         LogLine = StripChars(LogLine)
-        doc = LoadDomDocument("XMLLog.xml")
+        doc = LoadDomDocument(Application.StartupPath & "\XMLLog.xml")
         root = doc.SelectSingleNode( _
               "//LOGGING")
         If Not Parset = "" Then
@@ -75,10 +74,10 @@ Module modLogging
                 e.Attributes.Append(x)
                 root.AppendChild(e)
             End If
-            ' Parset sits inside '...' in the XPath, so a name containing an apostrophe makes the
-            ' lookup fail.
+            ' Parset sits inside "..." in the XPath, so a name containing an apostrophe is found
+            ' too; Windows file names hold no double quote.
             e = doc.SelectSingleNode( _
-                  "//LOGGING/PARSET[@Name='" & Parset & "']")
+                  "//LOGGING/PARSET[@Name=""" & Parset & """]")
             If e Is Nothing Then
                 e = doc.CreateElement("PARSET")
                 x = doc.CreateAttribute("Name")
@@ -87,7 +86,7 @@ Module modLogging
                 root.AppendChild(e)
             End If
             e = doc.SelectSingleNode( _
-                 "//LOGGING/PARSET[@Name='" & Parset & "']")
+                 "//LOGGING/PARSET[@Name=""" & Parset & """]")
             Dim e2 As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
             e2.InnerText = LogLine
             e.AppendChild(e2)

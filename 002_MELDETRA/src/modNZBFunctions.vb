@@ -3,7 +3,7 @@ Module modNZBFunctions
     ''' <summary>
     ''' FindExecutableA writes the path into the caller's buffer.
     ''' </summary>
-    Private Declare Function FindExecutable Lib "shell32" Alias "FindExecutableA" (ByVal lpFile As String, ByVal lpDirectory As String, ByVal sResult As String) As Long
+    Private Declare Function FindExecutable Lib "shell32" Alias "FindExecutableA" (ByVal lpFile As String, ByVal lpDirectory As String, ByVal sResult As String) As IntPtr
 
     Private Const MAX_PATH As Long = 260&
     Private Const ERROR_FILE_NO_ASSOCIATION As Long = 31&
@@ -21,7 +21,7 @@ Module modNZBFunctions
         ' Pre-sized to MAX_PATH because the call fills this string in place.
         sRes = Space(MAX_PATH)
 
-        lRetVal = FindExecutable(NzbFile, Path, sRes)
+        lRetVal = FindExecutable(NzbFile, Path, sRes).ToInt64
 
         ' The listed error codes give no path, and 32 or above counts as success. Callers may get
         ' Nothing, because only the success branch assigns the result.
@@ -40,7 +40,7 @@ Module modNZBFunctions
 
                 'if a null character is found then
                 If end_pos Then
-                    sPath = sRes
+                    sPath = Left(sRes, end_pos - 1)
                     GetNzbAssociatedExecutable = Trim(sPath)
                 Else
                     GetNzbAssociatedExecutable = ""
@@ -66,6 +66,7 @@ Module modNZBFunctions
         Catch ex As Exception
             frmMain.ToolStripStatusLabel.Text = "NZB gedetecteerd, maar geen gekoppeld programma gevonden om te downloaden..."
         End Try
+        nzbProc.Dispose()
     End Sub
     ''' <summary>
     ''' The poster, date, subject and count come from the module's NzbClass instance. NzbFile only

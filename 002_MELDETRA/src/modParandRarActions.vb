@@ -24,6 +24,7 @@ Module modParandRarActions
     End Enum
 
     Public Sub DoParSetActions(ByVal ParSet As String, ByVal ParFile As String, ByVal ParListViewItem As ListViewItem)
+        Dim bFilewatchModeIsSwitchedOff As Boolean
         Try
 
             ' DESC: Determines what to do with a parset action
@@ -33,7 +34,6 @@ Module modParandRarActions
             DamageStatus.Clear()
             MissingStatus.Clear()
 
-            Dim bFilewatchModeIsSwitchedOff As Boolean
             frmMain.GroupBoxSetInfo.Text = "Parset: " & ParSet & " information"
 
             ' The watcher is paused so files written by the copy, extraction or moves do not raise
@@ -110,6 +110,12 @@ Module modParandRarActions
                 ParListViewItem.Checked = False
                 frmMain.ResetProgressBarsAndStatusLabel()
             End If
+        Catch ex As Exception
+            ' A failure is logged and shown in the status bar.
+            AddLogEntry("Processing of: " & ParSet & " failed: " & ex.Message, "ERROR", ParSet)
+            frmMain.ToolStripStatusLabel.Text = "Processing of: " & ParSet & " failed: " & ex.Message
+            frmMain.Cursor = Cursors.Default
+        Finally
             ' Restore the watcher only if this call paused it; otherwise hand control back to the
             ' Go button.
             If bFilewatchModeIsSwitchedOff Then
@@ -121,7 +127,6 @@ Module modParandRarActions
             End If
             frmMain.btnProcessManipulation.Visible = False
             frmMain.btnAutoSense.Enabled = True
-        Catch ex As Exception
         End Try
     End Sub
 
@@ -139,8 +144,9 @@ Module modParandRarActions
 
         If ParListViewItem.ImageKey <> "TotalOK" And ParListViewItem.ImageKey <> "ParOK" Then
 
-            ' When Par2.exe is already running, no process is started and the result comes from
-            ' bRepairSucceeded as it was last set.
+            ' Cleared first, so a set whose run is skipped (Par2.exe already running) or prints no
+            ' verdict does not take the result of an earlier set.
+            bRepairSucceeded = False
             If Not CheckIfPar2ExeIsRunning(False) Then
                 Par2Process.StartInfo.FileName = Application.StartupPath & "\Par2.exe"
                 Par2Process.StartInfo.CreateNoWindow = True
@@ -448,10 +454,10 @@ Module modParandRarActions
             lngEndPos = InStrRev(Line, "%", -1, CompareMethod.Text)
             If lngEndPos <> 0 Then
                 ' Takes the text after the last ':' to the end of the line and drops the '%'. For
-                ' example, "Loading: 42%" gives " 42%", then 42.
+                ' example, "Loading: 42.5%" gives " 42.5%", then 425 on the bar of 1000.
                 strPercent = Trim(Mid(Line, lngStartPos + 1, lngEndPos - 1))
                 strPercent = Replace(strPercent, "%", "", Compare:=CompareMethod.Text)
-                intPercent = strPercent
+                intPercent = Val(strPercent) * 10
                 frmMain.ProgressBar.Value = intPercent
             End If
         End If
