@@ -44,7 +44,7 @@ Public Class MELDETRATests
     End Function
 
     Private Function Row(ByVal ParSet As String) As ListViewItem
-        Return Main.ListViewPar2Files.FindItemWithText(ParSet)
+        Return Main.ListViewPar2Files.Items(ParSet)
     End Function
 
     <Test()> _
@@ -60,7 +60,17 @@ Public Class MELDETRATests
         File.Copy(Path.Combine(Folder, "show.par2"), Path.Combine(Folder, "sub", "other.par2"))
         Main.ListViewPar2Files.Items.Clear()
         Settings.ParsetSubFolders = False
-        Main.SearchForPar2SetsInFolder(Folder)
+        ' Started from another folder, the log beside the program keeps its entries.
+        Dim StartFolder As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Folder
+        Try
+            Main.SearchForPar2SetsInFolder(Folder)
+        Finally
+            Environment.CurrentDirectory = StartFolder
+        End Try
+        Dim Log As String = File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml"))
+        StringAssert.Contains("Program started", Log)
+        StringAssert.Contains("Parset added: show", Log)
         Assert.AreEqual(1, Main.ListViewPar2Files.Items.Count)
         Assert.AreEqual("show", Main.ListViewPar2Files.Items(0).Text)
         Settings.ParsetSubFolders = True
@@ -78,6 +88,7 @@ Public Class MELDETRATests
         Try
             For Each ToTrash As Boolean In {False, True}
                 Dim Folder As String = ShowSet("go", 30)
+                File.WriteAllText(Path.Combine(Folder, "showcase.rar"), "another set")
                 Dim Damaged As Byte() = File.ReadAllBytes(Path.Combine(Folder, "show.r00"))
                 Damaged(200) = Damaged(200) Xor CByte(1)
                 File.WriteAllBytes(Path.Combine(Folder, "show.r00"), Damaged)
@@ -99,6 +110,7 @@ Public Class MELDETRATests
                 Assert.AreEqual(0, Directory.GetFiles(Folder, "*.par2").Length + Directory.GetFiles(Folder, "show.r*").Length)
                 Assert.AreEqual(ToTrash, File.Exists(Path.Combine(Trash, "Trash", "files", "show.r00")) And File.Exists(Path.Combine(Trash, "Trash", "files", "show.par2")))
                 Assert.IsTrue(File.Exists(Path.Combine(Folder, "~SavedNFOs", "show.nfo")))
+                Assert.IsTrue(File.Exists(Path.Combine(Folder, "showcase.rar")))
                 Assert.AreEqual({"show.r00", "show.rar"}, Main.ListViewRarFiles.Groups("show").Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).OrderBy(Function(Name) Name).ToArray)
                 Assert.IsNotNull(MELDETRA.My.MyProject.Forms.frmResults.ListViewResults.Groups("ResultsOK").Items.Cast(Of ListViewItem).FirstOrDefault(Function(Item) Item.Text = "show"))
             Next
@@ -116,7 +128,8 @@ Public Class MELDETRATests
     End Sub
 
     ''' <summary>
-    ''' One run of a set beyond repair (listed first, with RAR files) and a set without archive
+    ''' One run of a set without archive whose name begins another's, a set whose par2 file holds
+    ''' no verdict, a set beyond repair (with RAR files) and a set whose par2 file is gone
     ''' </summary>
     <Test()> _
     Public Sub GoMarksASetBeyondRepairAndMovesASetWithoutArchive()
@@ -124,25 +137,37 @@ Public Class MELDETRATests
         File.WriteAllBytes(Path.Combine(Folder, "show.r00"), New Byte(99) {})
         Dim Docs As String = TestFiles.NewFolder("docs")
         File.WriteAllText(Path.Combine(Docs, "docs.txt"), New String("d"c, 5000))
-        TestFiles.CreatePar2(Docs, "docs", 40, "docs.txt")
+        TestFiles.CreatePar2(Docs, "showdocs", 40, "docs.txt")
+        Dim Junk As String = TestFiles.NewFolder("junk")
+        File.WriteAllText(Path.Combine(Junk, "junk.par2"), New String("j"c, 500))
+        Dim Gone As String = TestFiles.NewFolder("gone")
+        File.WriteAllText(Path.Combine(Gone, "gone.par2"), "")
         Settings.DeletePar2Files = True
         Settings.ExtractInDifferentPathThenSource = True
         Settings.ExtractPath = TestFiles.NewFolder("extracted")
         Main.ListViewPar2Files.Items.Clear()
-        Main.SearchForPar2SetsInFolder(Folder)
         Main.SearchForPar2SetsInFolder(Docs)
+        Main.SearchForPar2SetsInFolder(Junk)
+        Main.SearchForPar2SetsInFolder(Folder)
+        Main.SearchForPar2SetsInFolder(Gone)
+        File.Delete(Path.Combine(Gone, "gone.par2"))
         Main.btnGo.Enabled = True
         Main.btnGo.PerformClick()
+
+        Assert.IsTrue(Main.btnGo.Enabled)
+        StringAssert.Contains("Processing of: gone failed", File.ReadAllText(Path.Combine(Application.StartupPath, "XMLLog.xml")))
+        Assert.AreNotEqual("TotalOK", Row("junk").ImageKey)
+        Assert.IsTrue(File.Exists(Path.Combine(Junk, "junk.par2")))
 
         Assert.AreEqual("Repair needed", Row("show").SubItems(1).Text)
         StringAssert.IsMatch("^You need \d+ more recovery blocks to be able to repair\.$", Row("show").SubItems(3).Text)
         Assert.IsFalse(File.Exists(Path.Combine(Settings.ExtractPath, "show", "a.txt")))
-        Assert.AreEqual("TotalOK", Row("docs").ImageKey)
-        Assert.AreEqual(New String("d"c, 5000), File.ReadAllText(Path.Combine(Settings.ExtractPath, "docs", "docs.txt")))
+        Assert.AreEqual("TotalOK", Row("showdocs").ImageKey)
+        Assert.AreEqual(New String("d"c, 5000), File.ReadAllText(Path.Combine(Settings.ExtractPath, "showdocs", "docs.txt")))
         Assert.AreEqual(0, Directory.GetFiles(Docs).Length)
         Dim Results As frmResults = MELDETRA.My.MyProject.Forms.frmResults
         StringAssert.IsMatch("^show \(You need \d+ more recovery blocks to be able to repair\.\)$", Results.ListViewResults.Groups("ResultsNOK").Items(0).Text)
-        Assert.AreEqual("docs", Results.ListViewResults.Groups("ResultsOK").Items(0).Text)
+        Assert.AreEqual("showdocs", Results.ListViewResults.Groups("ResultsOK").Items(0).Text)
     End Sub
 
     <Test()> _
@@ -150,6 +175,13 @@ Public Class MELDETRATests
         Dim Folder As String = ShowSet("arriving", 30)
         Dim Watch As String = Settings.FileWatchPath
         Settings.ExtractInDifferentPathThenSource = False
+        ' Declined from the menu with sets listed, nothing of FileWatch starts.
+        Main.ListViewPar2Files.Items.Clear()
+        Main.SearchForPar2SetsInFolder(Folder)
+        Answer("Turn on FileWatch?", "No")
+        Main.mnuStartFileWatch.PerformClick()
+        Assert.IsTrue(Main.MapKiezenToolStripMenuItem.Enabled)
+        Assert.IsFalse(Main.tmrKeepFileWatchAlive.Enabled)
         Main.ListViewPar2Files.Items.Clear()
         Main.btnAutoSense.PerformClick()
         Assert.AreEqual("Stop FileWatch", Main.btnAutoSense.Text)
@@ -178,6 +210,7 @@ Public Class MELDETRATests
         Main.InitializeApplication()
         TestFiles.ClearMailbox()
         TestFiles.AddMail(TestFiles.MultipartMail("MELDETRA:NZB", "test.nzb", TestFiles.NzbFile(3)))
+        TestFiles.AddMail(TestFiles.MultipartMail("MELDETRA:NZB", "second.nzb", TestFiles.NzbFile(2)))
         TestFiles.AddMail(TestFiles.PlainMail("Something else"))
         Dim Answers As String = TestFiles.MailFolder & "/smtp/box/new"
         Dim AnswerCount As Integer = If(Directory.Exists(Answers), Directory.GetFiles(Answers).Length, 0)
@@ -187,23 +220,46 @@ Public Class MELDETRATests
         Dim MailWindow As frmNzbEmail = MELDETRA.My.MyProject.Forms.frmNzbEmail
         MailWindow.CheckMailForNzb()
         Assert.IsTrue(MailWindow.Visible)
-        Dim Request As ListViewItem = MailWindow.lsvAttachements.Items(0)
+        Dim Request As ListViewItem = MailWindow.lsvAttachements.Items.Cast(Of ListViewItem).First(Function(Item) Item.SubItems(1).Text = "test.nzb")
         Assert.AreEqual({"Holiday show [1/3]", "test.nzb", "poster@example.org"}, {Request.Text, Request.SubItems(1).Text, Request.SubItems(2).Text})
         StringAssert.Contains("2010", Request.SubItems(3).Text)
         Assert.AreEqual("3", Request.SubItems(4).Text)
         Assert.AreEqual(1, MailWindow.colImages.Images.Count)
         Assert.AreEqual(1, TestFiles.MailCount(1))
-        Dim Answer As String = File.ReadAllText(Directory.GetFiles(Answers).OrderBy(Function(Name) File.GetLastWriteTime(Name)).Last)
-        Assert.AreEqual(AnswerCount + 1, Directory.GetFiles(Answers).Length)
+        Dim Answer As String = File.ReadAllText(Directory.GetFiles(Answers).First(Function(Name) File.ReadAllText(Name).Contains("'test.nzb'")))
+        Assert.AreEqual(AnswerCount + 2, Directory.GetFiles(Answers).Length)
         StringAssert.Contains("To: requester@example.org", Answer)
         StringAssert.Contains("Subject: Action received: MELDETRA:NZB", Answer)
         StringAssert.Contains("'test.nzb' (Containing: 3 files)", Answer)
-        StringAssert.Contains("xdg-open " & Path.Combine(Application.StartupPath, "Attachments", "test.nzb"), File.ReadAllText(StubLog))
+        ' Each request's NZB is opened once.
+        CollectionAssert.AreEquivalent({"test.nzb", "second.nzb"}.Select(Function(Name) "xdg-open " & Path.Combine(Application.StartupPath, "Attachments", Name)), File.ReadAllLines(StubLog).Select(Function(Line) Line.Trim))
+
+        ' A request whose NZB cannot be read is shown as an error and stays on the server.
+        MailWindow.Close()
+        TestFiles.AddMail(TestFiles.MultipartMail("MELDETRA:NZB", "bad.nzb", Text.Encoding.ASCII.GetBytes("no xml")))
+        Me.Answer("MELDETRA", "OK")
+        MailWindow = MELDETRA.My.MyProject.Forms.frmNzbEmail
+        MailWindow.CheckMailForNzb()
+        ' Given 5 seconds for a delete, the server still holds both messages.
+        Assert.AreEqual(2, TestFiles.MailCount(1))
 
         MailWindow.Close()
+        TestFiles.ClearMailbox()
+        TestFiles.AddMail(TestFiles.PlainMail("Something else"))
         MailWindow = MELDETRA.My.MyProject.Forms.frmNzbEmail
         MailWindow.CheckMailForNzb()
         Assert.IsFalse(MailWindow.Visible)
+
+        ' A shorter interval chosen after more ticks than it holds still leads to a check.
+        Main.tmrMailChecker.Interval = 10
+        Main.tmrMailChecker.Enabled = True
+        Settings.POP3CheckInterval = "5 Minutes"
+        Pump(1)
+        Settings.POP3CheckInterval = ""
+        Pump(1)
+        Main.tmrMailChecker.Enabled = False
+        Main.tmrMailChecker.Interval = 1000
+        StringAssert.DoesNotContain("-", Main.StripMailCheckStatus.Text)
         Settings.EnableMailChecker = False
     End Sub
 
@@ -234,6 +290,9 @@ Public Class MELDETRATests
         Window.Button1.PerformClick()
         Assert.AreEqual(Drawing.Color.Green, Window.lblConnectionTest.BackColor)
 
+        Window.txtSMTPServer.Text = ""
+        Window.OK_Button.PerformClick()
+        Assert.AreEqual("If mailchecker is enabled, the SMTP server cannot be empty...", Window.SettingsErrorProvider.GetError(Window.txtSMTPServer))
         Window.txtSMTPServer.Text = "127.0.0.1"
         Window.cmbDelayShutdown.SelectedItem = "3 Min"
         Window.chkKeepNFO.Checked = True

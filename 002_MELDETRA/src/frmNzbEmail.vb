@@ -153,6 +153,8 @@ Public Class frmNzbEmail
 
         Catch MyException As Exception
             MsgBox(MyException.Message, MsgBoxStyle.Critical)
+            ' The message numbers hold for this session only, so none is kept for the next check.
+            lsvMessages.Items.Clear()
         End Try
     End Sub
 End Class

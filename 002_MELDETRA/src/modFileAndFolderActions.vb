@@ -276,7 +276,9 @@ Module modFileAndFolderActions
         Dim blnDeleteToRecycleBin As String
 
         blnDeleteToRecycleBin = My.Settings.DeleteToTrashBin
-        colParFiles = My.Computer.FileSystem.GetFiles(SourceFolder, FileIO.SearchOption.SearchTopLevelOnly, "*" & ParSet & "*.par2", "*" & ParSet & "*.PAR2", "*" & ParSet & "*.Par2")
+        ' The set's own par2 files (set.par2, set.volNN+NN.par2), not those of a set whose name
+        ' holds this one.
+        colParFiles = My.Computer.FileSystem.GetFiles(SourceFolder, FileIO.SearchOption.SearchTopLevelOnly, ParSet & ".par2", ParSet & ".PAR2", ParSet & ".Par2", ParSet & ".vol*.par2", ParSet & ".vol*.PAR2", ParSet & ".vol*.Par2")
 
         For Each File In colParFiles
             If blnDeleteToRecycleBin = True Then
@@ -339,10 +341,12 @@ error_Renamed:
         Dim strFilesToDelete() As String
         ReDim strFilesToDelete(1)
 
-        strFilesToDelete(0) = "*" & ParSet & "*.*"
+        ' Only names that start with the set's name and a dot, so the files of a set whose name
+        ' holds this one stay.
+        strFilesToDelete(0) = ParSet & ".*"
         ' The first file name without its extension, e.g. "show.part01.rar" gives
-        ' "*show.part01*.*".
-        strFilesToDelete(1) = "*" & Replace(objFirstRarFileData.Name, objFirstRarFileData.Extension, "", , , CompareMethod.Text) & "*.*"
+        ' "show.part01.*".
+        strFilesToDelete(1) = Replace(objFirstRarFileData.Name, objFirstRarFileData.Extension, "", , , CompareMethod.Text) & ".*"
 
         For Each objListViewItem In objListViewGroup.Items
             frmMain.ToolStripStatusLabel.Text = "Deleting file: " & objListViewItem.Text
