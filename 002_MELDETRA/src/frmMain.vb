@@ -17,7 +17,7 @@ Public Class frmMain
         If StrComp(FileData.Extension, ".par2", CompareMethod.Text) = 0 Then
             ' Each row is keyed by its set's name, so the lookup finds that set alone, ignoring
             ' case, and not a set whose name begins with ParSet.
-            ListViewItemPar = ListViewPar2Files.Items(ParSet)
+            ListViewItemPar = GetListItemByNameFromPars(ParSet)
             If ListViewItemPar Is Nothing Then
                 ListViewItemPar = New ListViewItem(ParSet, "ParAlert")
                 ListViewItemPar.Name = ParSet
@@ -361,7 +361,7 @@ Public Class frmMain
                         TotalStatus.Clear()
                     Next
                 Else
-                    ListViewItemPar2Checked = ListViewPar2Files.Items(ProcessItem)
+                    ListViewItemPar2Checked = GetListItemByNameFromPars(ProcessItem)
                     If ListViewItemPar2Checked IsNot Nothing Then
                         If ListViewItemPar2Checked.ImageKey <> "TotalOK" Then
                             If ListViewItemPar2Checked.ImageKey <> "ParOK" Then
