@@ -251,15 +251,16 @@ Public Class MELDETRATests
         Assert.IsFalse(MailWindow.Visible)
 
         ' A shorter interval chosen after more ticks than it holds still leads to a check.
-        Main.tmrMailChecker.Interval = 10
-        Main.tmrMailChecker.Enabled = True
-        Settings.POP3CheckInterval = "5 Minutes"
-        Pump(1)
-        Settings.POP3CheckInterval = ""
-        Pump(1)
         Main.tmrMailChecker.Enabled = False
-        Main.tmrMailChecker.Interval = 1000
-        StringAssert.DoesNotContain("-", Main.StripMailCheckStatus.Text)
+        Dim Tick As Reflection.MethodInfo = Main.tmrMailChecker.GetType().GetMethod("OnTick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Settings.POP3CheckInterval = "5 Minutes"
+        For Count As Integer = 1 To 40
+            Tick.Invoke(Main.tmrMailChecker, {EventArgs.Empty})
+        Next
+        Settings.POP3CheckInterval = ""
+        Tick.Invoke(Main.tmrMailChecker, {EventArgs.Empty})
+        Tick.Invoke(Main.tmrMailChecker, {EventArgs.Empty})
+        Assert.AreEqual("Next NZB Mail Check: (00:00:28 sec.)", Main.StripMailCheckStatus.Text)
         Settings.EnableMailChecker = False
     End Sub
 
