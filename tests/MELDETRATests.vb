@@ -44,7 +44,7 @@ Public Class MELDETRATests
     End Function
 
     Private Function Row(ByVal ParSet As String) As ListViewItem
-        Return Main.ListViewPar2Files.Items(ParSet)
+        Return Main.GetListItemByNameFromPars(ParSet)
     End Function
 
     <Test()> _

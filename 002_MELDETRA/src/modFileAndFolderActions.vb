@@ -378,7 +378,9 @@ error_Renamed:
     ''' </summary>
     Private Sub DeleteToRecycleBin(ByVal File As String)
         If Environment.OSVersion.Platform = PlatformID.Unix Then
-            Process.Start("gio", "trash """ & Replace(File, "\", "/") & """").WaitForExit()
+            Using TrashProcess As Process = Process.Start("gio", "trash """ & Replace(File, "\", "/") & """")
+                TrashProcess.WaitForExit()
+            End Using
         Else
             My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         End If
