@@ -285,10 +285,10 @@ Public Class MELDETRATests
         Window.txtPOP3Server.Text = "127.0.0.1"
         Window.txtPOP3UserName.Text = "meldetra"
         Window.txtPOP3Password.Text = "wrong"
-        Window.Button1.PerformClick()
+        Window.btnTestConnection.PerformClick()
         Assert.AreEqual(Drawing.Color.Red, Window.lblConnectionTest.BackColor)
         Window.txtPOP3Password.Text = "secret"
-        Window.Button1.PerformClick()
+        Window.btnTestConnection.PerformClick()
         Assert.AreEqual(Drawing.Color.Green, Window.lblConnectionTest.BackColor)
 
         Window.txtSMTPServer.Text = ""

@@ -36,16 +36,16 @@ Partial Class frmSettings
         Me.chkShutdown = New System.Windows.Forms.CheckBox()
         Me.chkUpdates = New System.Windows.Forms.CheckBox()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.chkDoNotDeleteRarFiles = New System.Windows.Forms.CheckBox()
+        Me.chkDeleteRarFiles = New System.Windows.Forms.CheckBox()
         Me.btnBrowseExtractFolder = New System.Windows.Forms.Button()
         Me.txtExtractPath = New System.Windows.Forms.TextBox()
-        Me.chkExtractInSource = New System.Windows.Forms.CheckBox()
+        Me.chkExtractInDifferentPath = New System.Windows.Forms.CheckBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.chkFileWatchSubFolders = New System.Windows.Forms.CheckBox()
         Me.chkParsetSubfolders = New System.Windows.Forms.CheckBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.btnBrowseFileWatchPath = New System.Windows.Forms.Button()
-        Me.chkDoNotDeletePar2Files = New System.Windows.Forms.CheckBox()
+        Me.chkDeletePar2Files = New System.Windows.Forms.CheckBox()
         Me.txtFileWatchPath = New System.Windows.Forms.TextBox()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
@@ -64,7 +64,7 @@ Partial Class frmSettings
         Me.cmbPOP3CheckInterval = New System.Windows.Forms.ComboBox()
         Me.txtPOP3UserName = New System.Windows.Forms.TextBox()
         Me.Label6 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnTestConnection = New System.Windows.Forms.Button()
         Me.txtPOP3Password = New System.Windows.Forms.TextBox()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
@@ -221,10 +221,10 @@ Partial Class frmSettings
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.chkDoNotDeleteRarFiles)
+        Me.GroupBox2.Controls.Add(Me.chkDeleteRarFiles)
         Me.GroupBox2.Controls.Add(Me.btnBrowseExtractFolder)
         Me.GroupBox2.Controls.Add(Me.txtExtractPath)
-        Me.GroupBox2.Controls.Add(Me.chkExtractInSource)
+        Me.GroupBox2.Controls.Add(Me.chkExtractInDifferentPath)
         Me.GroupBox2.Location = New System.Drawing.Point(5, 292)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(408, 88)
@@ -232,15 +232,15 @@ Partial Class frmSettings
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "Rar Settings"
         '
-        'chkDoNotDeleteRarFiles
+        'chkDeleteRarFiles
         '
-        Me.chkDoNotDeleteRarFiles.AutoSize = True
-        Me.chkDoNotDeleteRarFiles.Location = New System.Drawing.Point(7, 62)
-        Me.chkDoNotDeleteRarFiles.Name = "chkDoNotDeleteRarFiles"
-        Me.chkDoNotDeleteRarFiles.Size = New System.Drawing.Size(187, 20)
-        Me.chkDoNotDeleteRarFiles.TabIndex = 9
-        Me.chkDoNotDeleteRarFiles.Text = "Delete rar files after extraction"
-        Me.chkDoNotDeleteRarFiles.UseVisualStyleBackColor = True
+        Me.chkDeleteRarFiles.AutoSize = True
+        Me.chkDeleteRarFiles.Location = New System.Drawing.Point(7, 62)
+        Me.chkDeleteRarFiles.Name = "chkDeleteRarFiles"
+        Me.chkDeleteRarFiles.Size = New System.Drawing.Size(187, 20)
+        Me.chkDeleteRarFiles.TabIndex = 9
+        Me.chkDeleteRarFiles.Text = "Delete rar files after extraction"
+        Me.chkDeleteRarFiles.UseVisualStyleBackColor = True
         '
         'btnBrowseExtractFolder
         '
@@ -261,15 +261,15 @@ Partial Class frmSettings
         Me.txtExtractPath.Size = New System.Drawing.Size(337, 20)
         Me.txtExtractPath.TabIndex = 7
         '
-        'chkExtractInSource
+        'chkExtractInDifferentPath
         '
-        Me.chkExtractInSource.AutoSize = True
-        Me.chkExtractInSource.Location = New System.Drawing.Point(6, 19)
-        Me.chkExtractInSource.Name = "chkExtractInSource"
-        Me.chkExtractInSource.Size = New System.Drawing.Size(201, 20)
-        Me.chkExtractInSource.TabIndex = 6
-        Me.chkExtractInSource.Text = "Extract files to the following folder"
-        Me.chkExtractInSource.UseVisualStyleBackColor = True
+        Me.chkExtractInDifferentPath.AutoSize = True
+        Me.chkExtractInDifferentPath.Location = New System.Drawing.Point(6, 19)
+        Me.chkExtractInDifferentPath.Name = "chkExtractInDifferentPath"
+        Me.chkExtractInDifferentPath.Size = New System.Drawing.Size(201, 20)
+        Me.chkExtractInDifferentPath.TabIndex = 6
+        Me.chkExtractInDifferentPath.Text = "Extract files to the following folder"
+        Me.chkExtractInDifferentPath.UseVisualStyleBackColor = True
         '
         'GroupBox1
         '
@@ -277,7 +277,7 @@ Partial Class frmSettings
         Me.GroupBox1.Controls.Add(Me.chkParsetSubfolders)
         Me.GroupBox1.Controls.Add(Me.Label1)
         Me.GroupBox1.Controls.Add(Me.btnBrowseFileWatchPath)
-        Me.GroupBox1.Controls.Add(Me.chkDoNotDeletePar2Files)
+        Me.GroupBox1.Controls.Add(Me.chkDeletePar2Files)
         Me.GroupBox1.Controls.Add(Me.txtFileWatchPath)
         Me.GroupBox1.Location = New System.Drawing.Point(6, 148)
         Me.GroupBox1.Name = "GroupBox1"
@@ -327,15 +327,15 @@ Partial Class frmSettings
         Me.btnBrowseFileWatchPath.Text = "..."
         Me.btnBrowseFileWatchPath.UseVisualStyleBackColor = True
         '
-        'chkDoNotDeletePar2Files
+        'chkDeletePar2Files
         '
-        Me.chkDoNotDeletePar2Files.AutoSize = True
-        Me.chkDoNotDeletePar2Files.Location = New System.Drawing.Point(6, 19)
-        Me.chkDoNotDeletePar2Files.Name = "chkDoNotDeletePar2Files"
-        Me.chkDoNotDeletePar2Files.Size = New System.Drawing.Size(171, 20)
-        Me.chkDoNotDeletePar2Files.TabIndex = 1
-        Me.chkDoNotDeletePar2Files.Text = "Delete Par2 files after repair"
-        Me.chkDoNotDeletePar2Files.UseVisualStyleBackColor = True
+        Me.chkDeletePar2Files.AutoSize = True
+        Me.chkDeletePar2Files.Location = New System.Drawing.Point(6, 19)
+        Me.chkDeletePar2Files.Name = "chkDeletePar2Files"
+        Me.chkDeletePar2Files.Size = New System.Drawing.Size(171, 20)
+        Me.chkDeletePar2Files.TabIndex = 1
+        Me.chkDeletePar2Files.Text = "Delete Par2 files after repair"
+        Me.chkDeletePar2Files.UseVisualStyleBackColor = True
         '
         'txtFileWatchPath
         '
@@ -434,7 +434,7 @@ Partial Class frmSettings
         Me.MailCheckerGroup.Controls.Add(Me.cmbPOP3CheckInterval)
         Me.MailCheckerGroup.Controls.Add(Me.txtPOP3UserName)
         Me.MailCheckerGroup.Controls.Add(Me.Label6)
-        Me.MailCheckerGroup.Controls.Add(Me.Button1)
+        Me.MailCheckerGroup.Controls.Add(Me.btnTestConnection)
         Me.MailCheckerGroup.Controls.Add(Me.txtPOP3Password)
         Me.MailCheckerGroup.Controls.Add(Me.Label7)
         Me.MailCheckerGroup.Enabled = False
@@ -521,14 +521,14 @@ Partial Class frmSettings
         Me.Label6.TabIndex = 4
         Me.Label6.Text = "Username:"
         '
-        'Button1
+        'btnTestConnection
         '
-        Me.Button1.Location = New System.Drawing.Point(19, 259)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(138, 22)
-        Me.Button1.TabIndex = 6
-        Me.Button1.Text = "Test connection..."
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnTestConnection.Location = New System.Drawing.Point(19, 259)
+        Me.btnTestConnection.Name = "btnTestConnection"
+        Me.btnTestConnection.Size = New System.Drawing.Size(138, 22)
+        Me.btnTestConnection.TabIndex = 6
+        Me.btnTestConnection.Text = "Test connection..."
+        Me.btnTestConnection.UseVisualStyleBackColor = True
         '
         'txtPOP3Password
         '
@@ -617,15 +617,15 @@ Partial Class frmSettings
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents btnBrowseExtractFolder As System.Windows.Forms.Button
     Friend WithEvents txtExtractPath As System.Windows.Forms.TextBox
-    Friend WithEvents chkExtractInSource As System.Windows.Forms.CheckBox
+    Friend WithEvents chkExtractInDifferentPath As System.Windows.Forms.CheckBox
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents chkVerifyOnly As System.Windows.Forms.CheckBox
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cmbLanguage As System.Windows.Forms.ComboBox
-    Friend WithEvents chkDoNotDeleteRarFiles As System.Windows.Forms.CheckBox
-    Friend WithEvents chkDoNotDeletePar2Files As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDeleteRarFiles As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDeletePar2Files As System.Windows.Forms.CheckBox
     Friend WithEvents lblRestartWarning As System.Windows.Forms.Label
     Friend WithEvents chkParsetSubfolders As System.Windows.Forms.CheckBox
     Friend WithEvents chkFileWatchSubFolders As System.Windows.Forms.CheckBox
@@ -648,7 +648,7 @@ Partial Class frmSettings
     Friend WithEvents txtPOP3Server As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents lblConnectionTest As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnTestConnection As System.Windows.Forms.Button
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents cmbPOP3CheckInterval As System.Windows.Forms.ComboBox
     Friend WithEvents MailCheckerGroup As System.Windows.Forms.GroupBox

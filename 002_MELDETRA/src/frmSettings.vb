@@ -32,11 +32,9 @@ Public Class frmSettings
         End If
 
         If Not modGlobals.bError Then
-            ' Some names are inverted: chkExtractInSource checked means extract to ExtractPath,
-            ' and the "DoNotDelete" boxes checked mean delete, matching their captions.
-            My.Settings.ExtractInDifferentPathThenSource = chkExtractInSource.Checked
-            My.Settings.DeletePar2Files = Me.chkDoNotDeletePar2Files.Checked
-            My.Settings.DeleteRarFiles = Me.chkDoNotDeleteRarFiles.Checked
+            My.Settings.ExtractInDifferentPathThenSource = chkExtractInDifferentPath.Checked
+            My.Settings.DeletePar2Files = Me.chkDeletePar2Files.Checked
+            My.Settings.DeleteRarFiles = Me.chkDeleteRarFiles.Checked
             My.Settings.ExtractPath = Me.txtExtractPath.Text
             My.Settings.FileWatchPath = Me.txtFileWatchPath.Text
             My.Settings.FileWatchSubFolders = Me.chkFileWatchSubFolders.Checked
@@ -86,12 +84,12 @@ Public Class frmSettings
             frmMain.ErrorProviderMain.SetError(frmMain.lblErrorText, "Some settings aren't filled out yet. Please do this now!")
             modGlobals.bError = True
         End If
-        Me.chkDoNotDeletePar2Files.Checked = My.Settings.DeletePar2Files
+        Me.chkDeletePar2Files.Checked = My.Settings.DeletePar2Files
         Me.chkFileWatchSubFolders.Checked = My.Settings.FileWatchSubFolders
-        Me.chkDoNotDeleteRarFiles.Checked = My.Settings.DeleteRarFiles
+        Me.chkDeleteRarFiles.Checked = My.Settings.DeleteRarFiles
         ' Setting Checked raises CheckedChanged, which enables or disables the extract path box
         ' and its browse button.
-        Me.chkExtractInSource.Checked = My.Settings.ExtractInDifferentPathThenSource
+        Me.chkExtractInDifferentPath.Checked = My.Settings.ExtractInDifferentPathThenSource
         Me.txtExtractPath.Text = My.Settings.ExtractPath
 
         ' This also raises CheckedChanged, which enables or disables the mail group.
@@ -150,9 +148,9 @@ Public Class frmSettings
         GetSettings()
     End Sub
 
-    Private Sub chkExtractInSource_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkExtractInSource.CheckedChanged
-        Me.txtExtractPath.Enabled = Me.chkExtractInSource.Checked
-        Me.btnBrowseExtractFolder.Enabled = Me.chkExtractInSource.Checked
+    Private Sub chkExtractInDifferentPath_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkExtractInDifferentPath.CheckedChanged
+        Me.txtExtractPath.Enabled = Me.chkExtractInDifferentPath.Checked
+        Me.btnBrowseExtractFolder.Enabled = Me.chkExtractInDifferentPath.Checked
     End Sub
 
     Private Sub btnBrowseExtractFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseExtractFolder.Click
@@ -191,7 +189,7 @@ Public Class frmSettings
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnTestConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestConnection.Click
         Me.lblConnectionTest.BackColor = Drawing.Color.Transparent
         Me.lblConnectionTest.ForeColor = Drawing.Color.Black
         Me.lblConnectionTest.Text = "Testing connection..."
