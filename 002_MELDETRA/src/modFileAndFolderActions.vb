@@ -270,10 +270,10 @@ Module modFileAndFolderActions
     Public Function DeletePar2Files(ByVal ParSet As String, ByVal SourceFolder As String) As Boolean
         ' On any error, a message is shown and False is returned. Files deleted before the error
         ' stay deleted.
-        On Error GoTo error_Renamed
+        On Error GoTo ErrorHandler
         Dim File As String
         Dim colParFiles As ReadOnlyCollection(Of String)
-        Dim blnDeleteToRecycleBin As String
+        Dim blnDeleteToRecycleBin As Boolean
 
         blnDeleteToRecycleBin = My.Settings.DeleteToTrashBin
         ' The set's own par2 files (set.par2, set.volNN+NN.par2), not those of a set whose name
@@ -290,7 +290,7 @@ Module modFileAndFolderActions
         DeletePar2Files = True
 
         Exit Function
-error_Renamed:
+ErrorHandler:
         MsgBox(Err().Description)
 
     End Function

@@ -4,7 +4,7 @@ Module modRegistryFunctions
         ' DESC: Searches in registry for a key and if no key is found it returns a Defaultvalue
         '       If a Defaultvalue is not specified the function returns nothing
         '
-        Dim strValue As String = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MELDETRA\Instellingen", strKey, DefaultValue)
+        Dim strValue As String = My.Computer.Registry.GetValue(ROOT_KEY, strKey, DefaultValue)
         ' A missing value and an empty stored value both fall back to DefaultValue, because
         ' Nothing compares equal to "" here.
         If strValue = "" Then strValue = DefaultValue
@@ -15,7 +15,7 @@ Module modRegistryFunctions
 
         ' DESC: Saves a key/value pair in the registry
         '
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\MELDETRA\Instellingen", strKey, strValue)
+        My.Computer.Registry.SetValue(ROOT_KEY, strKey, strValue)
     End Sub
 
 End Module
