@@ -108,8 +108,8 @@ Public Class frmMain
         FolderBrowserDialog.Description = "Browse to the folder where the par2 files are."
         FolderBrowserDialog.SelectedPath = My.Settings.LastPath
         ListViewPar2Files.Sorting = SortOrder.Ascending
-        Dim SelectedPath As DialogResult = FolderBrowserDialog.ShowDialog()
-        If SelectedPath = Windows.Forms.DialogResult.OK Then
+        Dim BrowseResult As DialogResult = FolderBrowserDialog.ShowDialog()
+        If BrowseResult = Windows.Forms.DialogResult.OK Then
             My.Settings.LastPath = FolderBrowserDialog.SelectedPath
             SearchForPar2SetsInFolder(FolderBrowserDialog.SelectedPath)
 
@@ -422,7 +422,7 @@ Public Class frmMain
         Dim strSubFolders As String
         If strFilePath = "" Then
             FileWatchPathResult = MsgBox("The FileWatchpath is still empty... do you want to choose a FileWatchpath now?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "No FileWatchpath")
-            If FileWatchPathResult = Windows.Forms.DialogResult.Yes Then
+            If FileWatchPathResult = MsgBoxResult.Yes Then
                 frmSettings.TopMost = True
                 frmSettings.ShowDialog()
 
@@ -444,7 +444,7 @@ Public Class frmMain
             ' An empty setting means subfolders are watched. The string is turned into a Boolean
             ' on the next line, and a string that is neither a Boolean nor a number would throw
             ' there.
-            If strSubFolders = "" Then strSubFolders = CStr(CBool("True"))
+            If strSubFolders = "" Then strSubFolders = "True"
             FileSystemWatcher.IncludeSubdirectories = strSubFolders
             ' Only file name changes are reported. Created therefore fires when the name appears,
             ' which can be before the content is fully written.
@@ -475,7 +475,7 @@ Public Class frmMain
         If btnAutoSense.Text = "Start FileWatch" Then
             If ListViewPar2Files.Items.Count <> 0 Then
                 ConfirmAutoSensing = MsgBox("By turning on the FileWatch system, your current list of Parsets will be deleted!" & vbCrLf & vbCrLf & "Do you want to turn on FileWatch?", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Turn on FileWatch?")
-                If ConfirmAutoSensing = Windows.Forms.DialogResult.Yes Then
+                If ConfirmAutoSensing = MsgBoxResult.Yes Then
                     ListViewPar2Files.CheckBoxes = False
                     ListViewPar2Files.Items.Clear()
                     ListViewRarFiles.Items.Clear()
@@ -536,7 +536,6 @@ Public Class frmMain
         Dim strPath As String
         Dim maxcount As Long = FileQueue.Count
         Dim FileData As IO.FileInfo
-        Dim XmlFileData As IO.FileInfo
         Dim NewFileData As IO.FileInfo
         Dim OriFileLocation As IO.FileInfo
         ' Walks the queue from its last entry down to the first, so removing the current entry
@@ -545,11 +544,10 @@ Public Class frmMain
         While maxcount >= 1
             Try
                 FileData = FileQueue.Item(maxcount - 1)
-                XmlFileData = FileData
                 strPath = FileData.Directory.FullName
-                If StrComp(XmlFileData.Extension, ".nzb", CompareMethod.Text) <> 0 Then
-                    If StrComp(XmlFileData.Extension, ".par2", CompareMethod.Text) = 0 Then
-                        ParSet = DeterminParSetName(XmlFileData.Name)
+                If StrComp(FileData.Extension, ".nzb", CompareMethod.Text) <> 0 Then
+                    If StrComp(FileData.Extension, ".par2", CompareMethod.Text) = 0 Then
+                        ParSet = DeterminParSetName(FileData.Name)
 
                     Else
                         ' A rar file whose name is not yet in the rar list makes the lookup throw.
@@ -559,19 +557,19 @@ Public Class frmMain
                             ParSet = ListViewRarFiles.FindItemWithText(FileData.Name).Group.ToString
 
                         Catch ex As Exception
-                            FileQueue.Remove(XmlFileData)
+                            FileQueue.Remove(FileData)
                             Exit While
                         End Try
                     End If
-                    AddLogEntry("Event trigger: " & XmlFileData.FullName & " detected and ready for processing at: " & TimeString, "FILEDETECTED", ParSet)
-                    If StrComp(XmlFileData.Extension, ".par2", CompareMethod.Text) = 0 Then
+                    AddLogEntry("Event trigger: " & FileData.FullName & " detected and ready for processing at: " & TimeString, "FILEDETECTED", ParSet)
+                    If StrComp(FileData.Extension, ".par2", CompareMethod.Text) = 0 Then
 
                         ' TempFolder is joined to the name with no separator, so it must end with
                         ' one. This is worked out before the move and used at the move back out of
                         ' the temp folder.
-                        NewFileData = My.Computer.FileSystem.GetFileInfo(TempFolder & XmlFileData.Name)
-                        Call MoveFileToTemp(XmlFileData)
-                        Call CheckCurrentFile(XmlFileData.FullName, ParSet, XmlFileData.Name)
+                        NewFileData = My.Computer.FileSystem.GetFileInfo(TempFolder & FileData.Name)
+                        Call MoveFileToTemp(FileData)
+                        Call CheckCurrentFile(FileData.FullName, ParSet, FileData.Name)
                         ' Watching is paused while the file goes back from the temp folder. Its
                         ' reappearance in the watched folder then raises no Created event, and it
                         ' is not queued a second time.
@@ -581,11 +579,11 @@ Public Class frmMain
                         If CheckTotalStatusIfReady(ParSet) Then
                             Call StartProcessingParList(ParSet)
                         End If
-                        AddLogEntry("FileWatch detected incomming file: " & XmlFileData.Name, "FILE", ParSet)
+                        AddLogEntry("FileWatch detected incomming file: " & FileData.Name, "FILE", ParSet)
 
                     Else
-                        If StrComp(XmlFileData.Extension, ".par2", CompareMethod.Text) <> 0 Then
-                            Dim ListViewGroup As ListViewGroup = ListViewRarFiles.FindItemWithText(XmlFileData.Name).Group
+                        If StrComp(FileData.Extension, ".par2", CompareMethod.Text) <> 0 Then
+                            Dim ListViewGroup As ListViewGroup = ListViewRarFiles.FindItemWithText(FileData.Name).Group
                             If Not ListViewGroup Is Nothing Then
                                 ParSet = ListViewGroup.Header
                                 ' The group's Tag is the key into the par list, while its Header
@@ -597,32 +595,32 @@ Public Class frmMain
                                 ' checked against.
                                 OriFileLocation = My.Computer.FileSystem.GetFileInfo(lvi.SubItems(2).Text)
                                 OriFileLocation = My.Computer.FileSystem.GetFileInfo(TempFolder & OriFileLocation.Name)
-                                NewFileData = My.Computer.FileSystem.GetFileInfo(TempFolder & XmlFileData.Name)
-                                Call MoveFileToTemp(XmlFileData)
-                                Call CheckCurrentFile(OriFileLocation.FullName, ParSet, XmlFileData.Name)
+                                NewFileData = My.Computer.FileSystem.GetFileInfo(TempFolder & FileData.Name)
+                                Call MoveFileToTemp(FileData)
+                                Call CheckCurrentFile(OriFileLocation.FullName, ParSet, FileData.Name)
                                 FileSystemWatcher.EnableRaisingEvents = False
                                 Call MoveFileFromTemp(NewFileData, strPath)
                                 FileSystemWatcher.EnableRaisingEvents = True
                                 If CheckTotalStatusIfReady(ParSet) Then
                                     Call StartProcessingParList(ParSet)
                                 End If
-                                AddLogEntry("FileWatch detected incomming file: " & XmlFileData.Name, "FILE", ParSet)
+                                AddLogEntry("FileWatch detected incomming file: " & FileData.Name, "FILE", ParSet)
 
                             End If
                         End If
                     End If
 
                 End If
-                FileQueue.Remove(XmlFileData)
+                FileQueue.Remove(FileData)
 
             Catch ex As Exception
-                FileQueue.Remove(XmlFileData)
+                FileQueue.Remove(FileData)
             End Try
             maxcount = maxcount - 1
         End While
     End Sub
 
-    Public Sub FileWatchAddFile(ByVal RecievedFile As String, ByVal ChangeType As Integer)
+    Public Sub FileWatchAddFile(ByVal RecievedFile As String, ByVal ChangeType As IO.WatcherChangeTypes)
         ' A failing step does not end the handler; the steps after it still run.
         On Error Resume Next
         Dim FileData As IO.FileInfo
@@ -631,10 +629,9 @@ Public Class frmMain
 
         FileData = My.Computer.FileSystem.GetFileInfo(RecievedFile)
         strPath = FileData.Directory.FullName
-        ' ChangeType is a WatcherChangeTypes value: 1 is Created and 2 is Deleted. Deletions are
-        ' ignored.
+        ' Deletions are ignored.
         Select Case ChangeType
-            Case 1
+            Case IO.WatcherChangeTypes.Created
                 'a file is created
                 Dim strFilename As String = FileData.Name
                 ParSet = DeterminParSetName(FileData.Name)
@@ -673,7 +670,7 @@ Public Class frmMain
                     End If
                 End If
 
-            Case 2
+            Case IO.WatcherChangeTypes.Deleted
 
         End Select
     End Sub
@@ -702,7 +699,7 @@ Public Class frmMain
     Private Sub TerminateMELDETRA()
         Dim TerminateMELDETRAResult As MsgBoxResult
         TerminateMELDETRAResult = MsgBox("You are about to quit MELDETRA, all current actions will be terminated. Are you sure you want to quit?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Quit MELDETRA?")
-        If TerminateMELDETRAResult = Windows.Forms.DialogResult.Yes Then
+        If TerminateMELDETRAResult = MsgBoxResult.Yes Then
             Me.Close()
         End If
     End Sub
@@ -741,7 +738,7 @@ Public Class frmMain
     End Sub
     Private Sub mnuDeletePar2Set_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDeletePar2Set.Click
         Dim lvi As ListViewItem
-        Dim ImportMailResult As MsgBoxResult
+        Dim DeleteParsetResult As MsgBoxResult
         If ListViewPar2Files.SelectedItems.Count > 0 Then
             lvi = ListViewPar2Files.SelectedItems.Item(0)
         Else
@@ -749,8 +746,8 @@ Public Class frmMain
         End If
         If lvi Is Nothing Then Exit Sub
 
-        ImportMailResult = MsgBox("Are you sure you want to delete the following Parset?" & vbCrLf & vbCrLf & lvi.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Delete Parset?")
-        If ImportMailResult = Windows.Forms.DialogResult.Yes Then
+        DeleteParsetResult = MsgBox("Are you sure you want to delete the following Parset?" & vbCrLf & vbCrLf & lvi.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Delete Parset?")
+        If DeleteParsetResult = MsgBoxResult.Yes Then
             ListViewPar2Files.Items.Remove(lvi)
             ' A set that was only listed has no rar group yet.
             Dim lvig As ListViewGroup = ListViewRarFiles.Groups(lvi.Text)
@@ -886,7 +883,7 @@ Public Class frmMain
     Private Sub ClearListToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearListToolStripMenuItem.Click
         Dim ClearListResult As MsgBoxResult
         ClearListResult = MsgBox("Are you sure you want to clear all items in the current list?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Clear list?")
-        If ClearListResult = Windows.Forms.DialogResult.Yes Then
+        If ClearListResult = MsgBoxResult.Yes Then
             ListViewPar2Files.Items.Clear()
             ListViewRarFiles.Items.Clear()
         End If
@@ -911,7 +908,7 @@ Public Class frmMain
                 ' Any failure to read the drive, such as an unavailable path, shows 0.
                 DriveSpace = My.Computer.FileSystem.GetDriveInfo(strFilePath).TotalFreeSpace
             Catch ex As Exception
-                DriveSpace = "0"
+                DriveSpace = 0
             End Try
             Me.ToolStripDiskSpace.Text = GetSizeOfFile(DriveSpace)
         End If
@@ -964,7 +961,7 @@ Public Class frmMain
                 ' Asked first: answered No, nothing is started.
                 If ListViewPar2Files.Items.Count <> 0 Then
                     ConfirmAutoSensing = MsgBox("By turning on the FileWatch system, your current list of Parsets will be deleted!" & vbCrLf & vbCrLf & "Do you want to turn on FileWatch?", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Turn on FileWatch?")
-                    If ConfirmAutoSensing <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                    If ConfirmAutoSensing <> MsgBoxResult.Yes Then Exit Sub
                 End If
                 tmrKeepFileWatchAlive.Enabled = True
                 MapKiezenToolStripMenuItem.Enabled = False
@@ -1054,9 +1051,7 @@ Public Class frmMain
         Dim strSec As String
         Dim tsTime As TimeSpan = TimeSpan.FromSeconds(Time)
         strHour = tsTime.Hours
-        tsTime = TimeSpan.FromSeconds(Time)
         strMin = tsTime.Minutes
-        tsTime = TimeSpan.FromSeconds(Time)
         strSec = tsTime.Seconds
         If Len(strHour) < 2 Then strHour = "0" & strHour
         If Len(strMin) < 2 Then strMin = "0" & strMin
