@@ -220,88 +220,87 @@ Module modParandRarActions
         Dim pSetInfo As ParSetInfo
         pSetInfo = dicSetInfo.Item(ParSet)
 
-        Dim BadLine As String = strLine
-        Dim lngStartPos As Integer, lngLen As Integer
+        Dim lngStartPos As Integer, lngEndPos As Integer
         Dim strLines(0) As String
         Dim strItem As String
         ' These two are reset on every line, so they only describe the line being analysed.
         bRepairPossible = False
         bRepairNotNeeded = False
 
-        If BadLine.Contains(vbCr) Then
+        If strLine.Contains(vbCr) Then
             strLines = Split(strLine, vbCr, Compare:=CompareMethod.Text)
         End If
 
         Dim ParItem As ListViewItem = frmMain.GetListItemByNameFromPars(ParSet)
 
-        If BadLine.Contains("There are") And BadLine.Contains("other files.") Then
+        If strLine.Contains("There are") And strLine.Contains("other files.") Then
             ' "There are " is 10 characters, so the count starts at position 11. "There are 25
             ' recoverable files" yields 25 and a total progress maximum of 27.
-            lngLen = 11
-            lngStartPos = InStr(BadLine, "recoverable files", CompareMethod.Text)
-            TotalStatus.Text = Trim(Mid(BadLine, lngLen, lngStartPos - lngLen))
+            lngStartPos = 11
+            lngEndPos = InStr(strLine, "recoverable files", CompareMethod.Text)
+            TotalStatus.Text = Trim(Mid(strLine, lngStartPos, lngEndPos - lngStartPos))
             frmMain.ProgressBarTotal.Maximum = CInt(TotalStatus.Text) + 2
             ParItem.SubItems(7).Text = TotalStatus.Text
         End If
 
-        If BadLine.Contains("Verifying source files:") Or BadLine.Contains("Verifying repaired files:") Then
+        If strLine.Contains("Verifying source files:") Or strLine.Contains("Verifying repaired files:") Then
             bVerifyBegin = True
         End If
-        If BadLine.Contains("Scanning extra files:") Then
+        If strLine.Contains("Scanning extra files:") Then
             bVerifyBegin = False
             bVerifyEnd = True
         End If
-        If BadLine.Contains("Repair is required.") Then
+        If strLine.Contains("Repair is required.") Then
             bVerifyEnd = False
             bStatusBegin = True
         End If
-        If BadLine.Contains("Repair is possible.") Then
+        If strLine.Contains("Repair is possible.") Then
             bRepairPossible = True
-        ElseIf BadLine.Contains("Repair is not possible.") Then
+        ElseIf strLine.Contains("Repair is not possible.") Then
             bRepairPossible = False
         End If
 
-        If BadLine.Contains("recovery blocks available.") Then
-            lngLen = 9
-            lngStartPos = InStr(BadLine, "recovery blocks available.", CompareMethod.Text)
-            pSetInfo.RepairBlocksAvailable = Trim(Mid(BadLine, lngLen, lngStartPos - lngLen))
+        If strLine.Contains("recovery blocks available.") Then
+            lngStartPos = 9
+            lngEndPos = InStr(strLine, "recovery blocks available.", CompareMethod.Text)
+            pSetInfo.RepairBlocksAvailable = Trim(Mid(strLine, lngStartPos, lngEndPos - lngStartPos))
             pSetInfo.DataBlocksAvailable = pSetInfo.DataBlocksAvailable + pSetInfo.RepairBlocksAvailable
             ' Update the pset 
             dicSetInfo.Item(ParSet) = pSetInfo
         End If
 
-        If BadLine.Contains("out of") And BadLine.Contains("data blocks available.") Then
-            lngLen = 9
+        If strLine.Contains("out of") And strLine.Contains("data blocks available.") Then
+            lngStartPos = 9
             'Get the first value
-            lngStartPos = InStr(BadLine, "out of", CompareMethod.Text)
+            lngEndPos = InStr(strLine, "out of", CompareMethod.Text)
             ' The first number lies between position 9 and "out of". For "You have 80 out of 100
             ' data blocks available." this gives " 80 ", trimmed to 80.
-            pSetInfo.DataBlocksAvailable = Trim(Mid(BadLine, lngLen, lngStartPos - lngLen))
+            pSetInfo.DataBlocksAvailable = Trim(Mid(strLine, lngStartPos, lngEndPos - lngStartPos))
             ' Skip past "out of " (7 characters) to the second number. In the example, 13 + 7 =
             ' 20, so Mid(20, 24 - 20) gives "100 ", trimmed to 100.
-            lngLen = lngStartPos + 7
+            lngStartPos = lngEndPos + 7
             'Get the second value
-            lngStartPos = InStr(BadLine, "data blocks available", CompareMethod.Text)
-            pSetInfo.DataBlocksTotal = Trim(Mid(BadLine, lngLen, lngStartPos - lngLen))
+            lngEndPos = InStr(strLine, "data blocks available", CompareMethod.Text)
+            pSetInfo.DataBlocksTotal = Trim(Mid(strLine, lngStartPos, lngEndPos - lngStartPos))
             frmMain.lblTotalBlocks.Text = pSetInfo.DataBlocksTotal
             frmMain.lblBlocksFound.Text = pSetInfo.DataBlocksAvailable + pSetInfo.RepairBlocksAvailable
             ' Update the pset 
             dicSetInfo.Item(ParSet) = pSetInfo
         End If
 
-        If BadLine.Contains("You need ") And BadLine.Contains(" more recovery blocks to be able to repair.") Then
-            lngLen = 9
+        If strLine.Contains("You need ") And strLine.Contains(" more recovery blocks to be able to repair.") Then
+            lngStartPos = 9
             'Get the first value
-            lngStartPos = InStr(BadLine, "more recovery blocks to be able to repair.", CompareMethod.Text)
+            lngEndPos = InStr(strLine, "more recovery blocks to be able to repair.", CompareMethod.Text)
             ' For "You need 12 more recovery blocks to be able to repair." the marker starts at
             ' position 13, so Mid(9, 4) gives " 12 ", trimmed to 12.
-            pSetInfo.BlocksNeededToRepair = Trim(Mid(BadLine, lngLen, lngStartPos - lngLen))
+            pSetInfo.BlocksNeededToRepair = Trim(Mid(strLine, lngStartPos, lngEndPos - lngStartPos))
             frmMain.lblBlocksNeeded.Text = pSetInfo.BlocksNeededToRepair
-            ParListViewItem.SubItems(3).Text = "You need " & Trim(Mid(BadLine, lngLen, lngStartPos - lngLen)) & " more recovery blocks to be able to repair."
+            ParListViewItem.SubItems(3).Text = "You need " & Trim(Mid(strLine, lngStartPos, lngEndPos - lngStartPos)) & " more recovery blocks to be able to repair."
             dicSetInfo.Item(ParSet) = pSetInfo
         End If
 
-        If BadLine.Contains("Computing Reed Solomon matrix.") Then
+        If strLine.Contains("Computing Reed Solomon matrix.") Then
             bStatusBegin = False
             bStatusEnd = True
             bRepairBegin = True
@@ -313,7 +312,7 @@ Module modParandRarActions
                 If strItem.StartsWith("Loading") Then
                     ChangeParStatusSubItem(ParListViewItem, "Loading par2 files")
                 End If
-                ChangeProgress(strItem, BadLine)
+                ChangeProgress(strItem, strLine)
                 frmMain.txtStatusText.Text = LineParser(strItem)
             Next
         End If
@@ -325,13 +324,13 @@ Module modParandRarActions
             ChangeParStatusSubItem(ParListViewItem, "Verifying")
 
             If UBound(strLines) = 0 Then
-                frmMain.txtStatusText.Text = BadLine
-                AddRarAndCheckStatus(BadLine, ParSet)
+                frmMain.txtStatusText.Text = strLine
+                AddRarAndCheckStatus(strLine, ParSet)
             Else
                 For Each strItem In strLines
                     Application.DoEvents()
                     AddRarAndCheckStatus(strItem, ParSet)
-                    ChangeProgress(strItem, BadLine)
+                    ChangeProgress(strItem, strLine)
                     frmMain.txtStatusText.Text = LineParser(strItem)
                 Next
             End If
@@ -340,27 +339,27 @@ Module modParandRarActions
         Dim ParGroup As ListViewGroup = frmMain.GetRarGroupByName(ParSet)
 
         ' The count is the text before the marker, so "3 file(s) are missing." gives "3 ".
-        If BadLine.Contains("file(s) are missing.") Then
-            lngStartPos = InStr(BadLine, "file(s) are missing.", CompareMethod.Text)
-            MissingStatus.Text = Mid(BadLine, 1, lngStartPos - 1)
+        If strLine.Contains("file(s) are missing.") Then
+            lngEndPos = InStr(strLine, "file(s) are missing.", CompareMethod.Text)
+            MissingStatus.Text = Mid(strLine, 1, lngEndPos - 1)
             ParItem.SubItems(4).Text = MissingStatus.Text
         End If
-        If BadLine.Contains("file(s) exist but are damaged.") Then
-            lngStartPos = InStr(BadLine, "file(s) exist but are damaged.", CompareMethod.Text)
-            DamageStatus.Text = Mid(BadLine, 1, lngStartPos - 1)
+        If strLine.Contains("file(s) exist but are damaged.") Then
+            lngEndPos = InStr(strLine, "file(s) exist but are damaged.", CompareMethod.Text)
+            DamageStatus.Text = Mid(strLine, 1, lngEndPos - 1)
             ParItem.SubItems(5).Text = DamageStatus.Text
         End If
-        If BadLine.Contains("file(s) are ok.") Then
-            lngStartPos = InStr(BadLine, "file(s) are ok.", CompareMethod.Text)
-            OkStatus.Text = Mid(BadLine, 1, lngStartPos - 1)
+        If strLine.Contains("file(s) are ok.") Then
+            lngEndPos = InStr(strLine, "file(s) are ok.", CompareMethod.Text)
+            OkStatus.Text = Mid(strLine, 1, lngEndPos - 1)
             ParItem.SubItems(6).Text = OkStatus.Text
         End If
 
-        If BadLine.Contains("All files are correct, repair is not required.") Then
+        If strLine.Contains("All files are correct, repair is not required.") Then
             bRepairNotNeeded = True
         End If
 
-        If BadLine.Contains("Repair complete.") Then
+        If strLine.Contains("Repair complete.") Then
             bRepairPossible = True
             bRepairNotNeeded = True
         End If
@@ -371,11 +370,11 @@ Module modParandRarActions
             bStatusEnd = False
 
             If UBound(strLines) = 0 Then
-                frmMain.txtStatusText.Text = BadLine
+                frmMain.txtStatusText.Text = strLine
             Else
                 For Each strItem In strLines
                     Application.DoEvents()
-                    ChangeProgress(strItem, BadLine)
+                    ChangeProgress(strItem, strLine)
                     frmMain.txtStatusText.Text = LineParser(strItem)
                 Next
             End If
@@ -383,7 +382,7 @@ Module modParandRarActions
 
         ' Every line is checked for a verdict, so the outcome is set by whichever verdict line
         ' Par2 prints.
-        CheckParSetStatus(BadLine, ParSet, ParListViewItem)
+        CheckParSetStatus(strLine, ParSet, ParListViewItem)
 
     End Sub
 
@@ -395,13 +394,13 @@ Module modParandRarActions
         ' DESC: Checks and updates all the filesets status
         '
 
-        Dim RarItem As ListViewItem
+        Dim ParItem As ListViewItem
 
         ' A verify-only run with all files correct counts as success, just like a completed
         ' repair.
         If AnalyzeLine.Contains("Repair complete.") Or AnalyzeLine.Contains("All files are correct, repair is not required.") Then
             AddLogEntry("Repair of parset: " & ParSet & " completed succesfully...", "REPAIROK", ParSet)
-            RarItem = frmMain.GetListItemByNameFromPars(ParSet)
+            ParItem = frmMain.GetListItemByNameFromPars(ParSet)
             bRepairSucceeded = True
             frmMain.ProgressBar.Value = 0
             frmMain.ProgressBarTotal.Value = 0
@@ -413,7 +412,7 @@ Module modParandRarActions
             bStatusEnd = False
             bRepairBegin = False
             bRepairEnd = False
-            RarItem.ImageKey = "ParOk"
+            ParItem.ImageKey = "ParOk"
             ParListViewItem.SubItems(1).Text = "Finished"
 
         End If
@@ -421,7 +420,7 @@ Module modParandRarActions
         ' in a verify-only run it stays, and extraction is skipped.
         If AnalyzeLine.Contains("Repair is required.") Then
             AddLogEntry("Repair of parset: " & ParSet & " is needed...", "REPAIRNEEDED", ParSet)
-            RarItem = frmMain.GetListItemByNameFromPars(ParSet)
+            ParItem = frmMain.GetListItemByNameFromPars(ParSet)
             bRepairSucceeded = False
             frmMain.ProgressBar.Value = 0
             frmMain.ProgressBarTotal.Value = 0
@@ -433,7 +432,7 @@ Module modParandRarActions
             bStatusEnd = False
             bRepairBegin = False
             bRepairEnd = False
-            RarItem.ImageKey = "ParNok"
+            ParItem.ImageKey = "ParNok"
             ParListViewItem.SubItems(1).Text = "Repair needed"
         End If
 
