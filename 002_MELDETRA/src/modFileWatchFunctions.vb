@@ -19,7 +19,7 @@ Module modFileWatchFunctions
                 CheckTotalStatusIfReady = True
                 AddLogEntry("Parset: " & ParSet & " has enough blocks to continiue", "INFO", ParSet)
             Else
-                AddLogEntry("At: " & TimeString & " Parset: " & ParSet & " did not have enough blocks available to continiue. Blocks needed to continiue: " & CType(.BlocksNeededToRepair, String), "INFO", ParSet)
+                AddLogEntry("At: " & TimeString & " Parset: " & ParSet & " did not have enough blocks available to continiue. Blocks needed to continiue: " & .BlocksNeededToRepair, "INFO", ParSet)
                 CheckTotalStatusIfReady = False
             End If
 
@@ -82,33 +82,33 @@ Module modFileWatchFunctions
         frmMain.GroupBoxSetInfo.Text = "Parset: " & ParSet & " information"
     End Sub
     Private Sub StartPar2Process(ByVal Par2File As String, ByVal ParSet As String)
-        Dim PP2Process As New Process
+        Dim VerifyProcess As New Process
         frmMain.Cursor = Cursors.WaitCursor
         ' Reset so a result from the previous file is never reused when this run is skipped or
         ' finds nothing.
         iStatus = 0
         If CheckIfPar2ExeIsRunning(False) = False Then
             frmMain.btnProcessManipulation.Visible = True
-            PP2Process.StartInfo.FileName = Application.StartupPath & "\Par2.exe"
-            PP2Process.StartInfo.CreateNoWindow = True
-            PP2Process.StartInfo.UseShellExecute = False
-            PP2Process.StartInfo.RedirectStandardError = False
-            PP2Process.StartInfo.RedirectStandardOutput = True
-            PP2Process.StartInfo.Arguments = "v """ & Par2File & """"
-            PP2Process.Start()
+            VerifyProcess.StartInfo.FileName = Application.StartupPath & "\Par2.exe"
+            VerifyProcess.StartInfo.CreateNoWindow = True
+            VerifyProcess.StartInfo.UseShellExecute = False
+            VerifyProcess.StartInfo.RedirectStandardError = False
+            VerifyProcess.StartInfo.RedirectStandardOutput = True
+            VerifyProcess.StartInfo.Arguments = "v """ & Par2File & """"
+            VerifyProcess.Start()
             ' All output is read before WaitForExit, so the child cannot block on a full output
             ' pipe.
-            Dim out As String = PP2Process.StandardOutput.ReadLine()
+            Dim out As String = VerifyProcess.StandardOutput.ReadLine()
             ' The trailing vbCr makes AnalyzeReceivedFile take its Split branch, which yields the
             ' line plus an empty string.
             While out IsNot Nothing
                 'Check if file is damaged
                 AnalyzeReceivedFile(out & vbCr, ParSet)
-                out = PP2Process.StandardOutput.ReadLine()
+                out = VerifyProcess.StandardOutput.ReadLine()
             End While
-            PP2Process.WaitForExit()
+            VerifyProcess.WaitForExit()
         End If
-        PP2Process.Dispose()
+        VerifyProcess.Dispose()
         frmMain.Cursor = Cursors.Default
         frmMain.btnProcessManipulation.Visible = False
     End Sub
@@ -118,60 +118,58 @@ Module modFileWatchFunctions
     ''' </summary>
     Private Sub AnalyzeReceivedFile(ByVal strLine As String, ByVal ParSet As String)
         'Do some analyzing on filenames and put those in global variables
-        Dim Line As String
-        Dim strChar As String
-        Dim index As Integer
-        Dim Index2 As Integer
-        Dim s As New ParSetInfo
-        If dicSetInfo.ContainsKey(ParSet) = False Then dicSetInfo.Add(ParSet, s)
-        ' s is a copy of the stored structure; every change is written back to dicSetInfo.
-        s = dicSetInfo.Item(ParSet)
+        Dim strItem As String
+        Dim intBeginPos As Integer
+        Dim intEndPos As Integer
+        Dim SetInfo As New ParSetInfo
+        If dicSetInfo.ContainsKey(ParSet) = False Then dicSetInfo.Add(ParSet, SetInfo)
+        ' SetInfo is a copy of the stored structure; every change is written back to dicSetInfo.
+        SetInfo = dicSetInfo.Item(ParSet)
 
-        Line = strLine
-        Dim strarray() As String
+        Dim strLines() As String
 
-        If Line.Contains(vbCr) = True Then
-            strarray = Split(strLine, vbCr, , CompareMethod.Text)
+        If strLine.Contains(vbCr) = True Then
+            strLines = Split(strLine, vbCr, , CompareMethod.Text)
         Else
-            ReDim strarray(0)
+            ReDim strLines(0)
         End If
-        For Each strChar In strarray
-            If strChar.StartsWith("Target:") And strChar.EndsWith(" - found.") Then
+        For Each strItem In strLines
+            If strItem.StartsWith("Target:") And strItem.EndsWith(" - found.") Then
                 iStatus = 1
-                index = InStr(strChar, """", CompareMethod.Text)
-                Index2 = InStrRev(strChar, """", -1, CompareMethod.Text)
+                intBeginPos = InStr(strItem, """", CompareMethod.Text)
+                intEndPos = InStrRev(strItem, """", -1, CompareMethod.Text)
             End If
-            If strChar.Contains(" - found.") Then
+            If strItem.Contains(" - found.") Then
                 iStatus = 1
             End If
-            If strChar.StartsWith("Target:") And strChar.Contains(" - damaged.") Then
+            If strItem.StartsWith("Target:") And strItem.Contains(" - damaged.") Then
                 iStatus = 2
-                index = InStr(strChar, """", CompareMethod.Text)
-                Index2 = InStrRev(strChar, """", -1, CompareMethod.Text)
+                intBeginPos = InStr(strItem, """", CompareMethod.Text)
+                intEndPos = InStrRev(strItem, """", -1, CompareMethod.Text)
             End If
-            If strChar.StartsWith("File:") And strChar.EndsWith(" - no data found.") Then
+            If strItem.StartsWith("File:") And strItem.EndsWith(" - no data found.") Then
                 iStatus = 2
-                index = InStr(strChar, """", CompareMethod.Text)
-                Index2 = InStrRev(strChar, """", -1, CompareMethod.Text)
+                intBeginPos = InStr(strItem, """", CompareMethod.Text)
+                intEndPos = InStrRev(strItem, """", -1, CompareMethod.Text)
             End If
             ' "You have 90 out of 100 data blocks available.": position 9 is just past "You have
-            ' ", so the text up to "out of" trims to 90. Index2 + 7 skips "out of ", which gives
+            ' ", so the text up to "out of" trims to 90. intEndPos + 7 skips "out of ", which gives
             ' 100. Non-numeric text makes CType throw.
-            If Line.StartsWith("You have") And Line.Contains("out of") And Line.Contains("data blocks available.") Then
-                index = 9
-                Index2 = InStr(Line, "out of", CompareMethod.Text)
-                s.CurrentDataBlocks = CType(Trim(Mid(Line, index, Index2 - index)), Long)
-                index = Index2 + 7
-                Index2 = InStr(Line, "data blocks available", CompareMethod.Text)
-                s.DataBlocksTotal = CType(Trim(Mid(Line, index, Index2 - index)), Long)
-                dicSetInfo.Item(ParSet) = s
+            If strLine.StartsWith("You have") And strLine.Contains("out of") And strLine.Contains("data blocks available.") Then
+                intBeginPos = 9
+                intEndPos = InStr(strLine, "out of", CompareMethod.Text)
+                SetInfo.CurrentDataBlocks = CType(Trim(Mid(strLine, intBeginPos, intEndPos - intBeginPos)), Long)
+                intBeginPos = intEndPos + 7
+                intEndPos = InStr(strLine, "data blocks available", CompareMethod.Text)
+                SetInfo.DataBlocksTotal = CType(Trim(Mid(strLine, intBeginPos, intEndPos - intBeginPos)), Long)
+                dicSetInfo.Item(ParSet) = SetInfo
             End If
             ' "You have 8 recovery blocks available." yields 8 by the same position-9 start.
-            If Line.StartsWith("You have") And Line.Contains("recovery blocks available.") Then
-                index = 9
-                Index2 = InStr(Line, "recovery blocks available.", CompareMethod.Text)
-                s.CurrentRepairBlocks = CType(Trim(Mid(Line, index, Index2 - index)), Long)
-                dicSetInfo.Item(ParSet) = s
+            If strLine.StartsWith("You have") And strLine.Contains("recovery blocks available.") Then
+                intBeginPos = 9
+                intEndPos = InStr(strLine, "recovery blocks available.", CompareMethod.Text)
+                SetInfo.CurrentRepairBlocks = CType(Trim(Mid(strLine, intBeginPos, intEndPos - intBeginPos)), Long)
+                dicSetInfo.Item(ParSet) = SetInfo
             End If
         Next
     End Sub

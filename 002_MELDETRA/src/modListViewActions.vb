@@ -44,13 +44,13 @@ Module modListViewActions
     ''' at 9 and 15 give Mid(Line, 10, 6) = `a.rar"`, and the Replace leaves a.rar.
     ''' </summary>
     Public Sub AddRarAndCheckStatus(ByVal Line As String, ByVal ParSet As String)
-        Dim index As Integer
-        Dim Index2 As Integer
+        Dim intBeginPos As Integer
+        Dim intEndPos As Integer
         Dim Rarfilename As String
-        Dim RarAndStatus As ListViewItem
-        index = InStr(Line, """", CompareMethod.Text)
-        Index2 = InStrRev(Line, """", -1, CompareMethod.Text)
-        Rarfilename = Mid(Line, index + 1, Index2 - index)
+        Dim RarItem As ListViewItem
+        intBeginPos = InStr(Line, """", CompareMethod.Text)
+        intEndPos = InStrRev(Line, """", -1, CompareMethod.Text)
+        Rarfilename = Mid(Line, intBeginPos + 1, intEndPos - intBeginPos)
         Rarfilename = Replace(Rarfilename, """", "", 1, , CompareMethod.Text)
         ' Default for Target lines that match no known ending.
         Dim strFilestatus As String = "Busy"
@@ -70,9 +70,9 @@ Module modListViewActions
                 DamageStatus.Text = CStr(DamageStatus.Count + 1)
                 AddLogEntry("File found: " & Rarfilename & " status is: 'damaged'", "FILE", ParSet)
             End If
-            RarAndStatus = frmMain.GetListItemByNameFromRars(Rarfilename, strFilestatus)
-            If RarAndStatus IsNot Nothing Then
-                AddMemberToGroup(frmMain.ListViewRarFiles, RarAndStatus, ParSet)
+            RarItem = frmMain.GetListItemByNameFromRars(Rarfilename, strFilestatus)
+            If RarItem IsNot Nothing Then
+                AddMemberToGroup(frmMain.ListViewRarFiles, RarItem, ParSet)
             End If
         End If
     End Sub
