@@ -20,7 +20,7 @@ Public Class frmNzbEmail
 
             Dim objPOP3Item As POP3MessageListItem
             Dim objSMTP As New SMTP
-            Dim lvSubItem As ListViewItem
+            Dim lvMessage As ListViewItem
             Dim objPOP3Email As POP3Email
 
             NzbClass = New NzbClass
@@ -30,13 +30,13 @@ Public Class frmNzbEmail
             objPOP3 = New POP3Connector.POP3Connector(My.Settings.POP3Server, 110)
             If objPOP3.Connect(My.Settings.POP3UserName, My.Settings.POP3PassWord, False) Then
                 For Each objPOP3Item In objPOP3.List()
-                    objPOP3Email = objPOP3.GetMessage(Convert.ToInt32(objPOP3Item.MessageId), POP3Connector.POP3Connector.StreamType.InMemoryStream)
+                    objPOP3Email = objPOP3.GetMessage(objPOP3Item.MessageId, POP3Connector.POP3Connector.StreamType.InMemoryStream)
                     If String.Compare(objPOP3Email.Subject, "MELDETRA:NZB") = 0 Then
-                        lvSubItem = New ListViewItem(objPOP3Item.MessageId)
-                        lvSubItem.SubItems.Add(objPOP3Email.Subject)
-                        lvSubItem.SubItems.Add(objPOP3Email.From)
-                        lvSubItem.SubItems.Add(objPOP3Item.Size)
-                        lsvMessages.Items.Add(lvSubItem)
+                        lvMessage = New ListViewItem(objPOP3Item.MessageId)
+                        lvMessage.SubItems.Add(objPOP3Email.Subject)
+                        lvMessage.SubItems.Add(objPOP3Email.From)
+                        lvMessage.SubItems.Add(objPOP3Item.Size)
+                        lsvMessages.Items.Add(lvMessage)
                     End If
                 Next
             End If
@@ -56,74 +56,64 @@ Public Class frmNzbEmail
     End Sub
 
     Private Sub DisplayMessage(ByVal vobjPOP3Email As POP3Email, ByVal AttachementCollection As Collection, ByVal NzbClass As NzbClass, ByVal SMTP As SMTP)
-        Try
+        Dim Attachement As Attachement
+        Dim strBody As String
+        Dim objFileInfo As IO.FileInfo
+        Dim objFileIcon As System.Drawing.Icon
+        Dim count As Integer = 0
+        Dim lvitem As ListViewItem
+        Dim subSHFI As IntPtr
+        Dim shfi As IconLib.SHFILEINFO
 
-            Dim Attachement As Attachement
-            Dim strBody As String
-            Dim objFileInfo As IO.FileInfo
-            Dim objFileIcon As System.Drawing.Icon
-            Dim count As Integer = 0
-            Dim lvitem As ListViewItem
-            Dim subSHFI As IntPtr
-            Dim shfi As IconLib.SHFILEINFO
+        colImages.Images.Clear()
+        ' A failing attachment ends the message: the caller shows the error and keeps the message
+        ' on the server.
+        For Each objPOP3Attachment As POP3Attachment In vobjPOP3Email.POP3Attachments
+            Attachement = New Attachement
+            Attachement.Name = objPOP3Attachment.Name
+            Attachement.FileReference = objPOP3Attachment.Filename
+            objFileInfo = My.Computer.FileSystem.GetFileInfo(Attachement.FileReference)
 
-            colImages.Images.Clear()
-            For Each objPOP3Attachment As POP3Attachment In vobjPOP3Email.POP3Attachments
-                Try
-                    Attachement = New Attachement
-                    Attachement.Name = objPOP3Attachment.Name
-                    Attachement.FileReference = objPOP3Attachment.Filename
-                    objFileInfo = My.Computer.FileSystem.GetFileInfo(Attachement.FileReference)
+            If String.Compare(objFileInfo.Extension, ".nzb", True) = 0 Then
+                'Loading the nzbclass so it contains all information
 
-                    If String.Compare(objFileInfo.Extension, ".nzb", True) = 0 Then
-                        'Loading the nzbclass so it contains all information
+                NzbClass.LoadNzb(Attachement.FileReference)
+                AttachementCollection.Add(Attachement, Nothing, Nothing, Nothing)
 
-                        NzbClass.LoadNzb(Attachement.FileReference)
-                        AttachementCollection.Add(Attachement, Nothing, Nothing, Nothing)
+                subSHFI = IconLib.SHGetFileInfo(objPOP3Attachment.Filename, _
+                                                0, _
+                                                shfi, _
+                                                System.Runtime.InteropServices.Marshal.SizeOf(shfi), _
+                                                256)
+                objFileIcon = Icon.FromHandle(shfi.hIcon)
+                colImages.Images.Add(objFileIcon)
 
-                        subSHFI = IconLib.SHGetFileInfo(objPOP3Attachment.Filename, _
-                                                        0, _
-                                                        shfi, _
-                                                        System.Runtime.InteropServices.Marshal.SizeOf(shfi), _
-                                                        256)
-                        objFileIcon = Icon.FromHandle(shfi.hIcon)
-                        colImages.Images.Add(objFileIcon)
+                count = colImages.Images.Count - 1
+                lvitem = New ListViewItem(NzbClass.Subject, count)
+                lvitem.SubItems.Add(objPOP3Attachment.Name)
+                lvitem.SubItems.Add(NzbClass.Poster)
+                lvitem.SubItems.Add(NzbClass.PostDate)
+                lvitem.SubItems.Add(NzbClass.Count)
+                lvitem.Tag = objPOP3Attachment.Filename
+                lsvAttachements.Items.Add(lvitem)
 
-                        count = colImages.Images.Count - 1
-                        lvitem = New ListViewItem(NzbClass.Subject, (count))
-                        lvitem.SubItems.Add(objPOP3Attachment.Name)
-                        lvitem.SubItems.Add(NzbClass.Poster)
-                        lvitem.SubItems.Add(NzbClass.PostDate)
-                        lvitem.SubItems.Add(NzbClass.Count)
-                        lvitem.Tag = objPOP3Attachment.Filename
-                        lsvAttachements.Items.Add(lvitem)
+                ' lets resize the name column, so it always fits...
+                lsvAttachements.Columns.Item(1).Width = -1
 
-                        ' lets resize the name column, so it always fits...
-                        lsvAttachements.Columns.Item(1).Width = -1
-
-                        strBody &= "Description: " & NzbClass.Subject & vbCrLf & "Name: '" & Attachement.Name & "' (Containing: " & NzbClass.Count & " files)" & vbCrLf & "File: '" & Attachement.FileReference & "'" & vbCrLf & vbCrLf
-                    End If
-                Catch ex As Exception
-                    ' A failing attachment ends the message: the caller shows the error and keeps
-                    ' the message on the server.
-                    Throw
-                End Try
-
-            Next
-
-            ' One confirmation lists every NZB file of the message, then each is opened.
-            If strBody <> "" Then
-                SMTP.SendMail(vobjPOP3Email.From, vobjPOP3Email.To, "Action received: " & vobjPOP3Email.Subject, _
-                              "Youre request has been received:" & vbCrLf & vbCrLf & _
-                              "The following NZB files wil be processed:" & vbCrLf & vbCrLf & _
-                              strBody)
-                Execute()
-
-                frmMain.ToolStripStatusLabel.Text = ""
+                strBody &= "Description: " & NzbClass.Subject & vbCrLf & "Name: '" & Attachement.Name & "' (Containing: " & NzbClass.Count & " files)" & vbCrLf & "File: '" & Attachement.FileReference & "'" & vbCrLf & vbCrLf
             End If
-        Catch MyException As Exception
-            Throw
-        End Try
+        Next
+
+        ' One confirmation lists every NZB file of the message, then each is opened.
+        If strBody <> "" Then
+            SMTP.SendMail(vobjPOP3Email.From, vobjPOP3Email.To, "Action received: " & vobjPOP3Email.Subject, _
+                          "Youre request has been received:" & vbCrLf & vbCrLf & _
+                          "The following NZB files wil be processed:" & vbCrLf & vbCrLf & _
+                          strBody)
+            Execute()
+
+            frmMain.ToolStripStatusLabel.Text = ""
+        End If
     End Sub
 
     Sub Execute()
