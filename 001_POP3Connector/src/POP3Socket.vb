@@ -63,10 +63,8 @@ Public Class POP3Socket
 		If Not sckSocket Is Nothing Then
 			SetMsg("QUIT")
 			sckSocket.Close()
-			sckSocket = Nothing
-		Else
-			sckSocket = Nothing
 		End If
+		sckSocket = Nothing
 	End Sub
 
 	''' <summary>
@@ -92,7 +90,6 @@ Public Class POP3Socket
 	''' </summary>
 	Protected Function GetMsg() As String
 		Dim intByteCnt As Integer
-		Static strBuffer As String = ""
 
 		If sckSocket.Connected Then
 			' One Receive returns only what has arrived, so a long reply may need several
@@ -113,7 +110,7 @@ Public Class POP3Socket
 	Protected Function GetMsgMemoryStream(ByVal venuStreamType As POP3Connector.StreamType) As Stream
 		Dim intByteCnt As Integer
 		Dim fmsStream As FileStream
-		Dim obj_Temp As Stream
+		Dim objStream As Stream
 		Dim sw As StreamWriter
 		Dim strBuffer As String = ""
 
@@ -123,10 +120,10 @@ Public Class POP3Socket
 				' call.
 				fmsStream = New FileStream("temp.dat", FileMode.Create)
 				sw = New StreamWriter(fmsStream)
-				obj_Temp = sw.BaseStream
+				objStream = sw.BaseStream
 			Else
-				obj_Temp = New System.IO.MemoryStream
-				sw = New StreamWriter(obj_Temp)
+				objStream = New System.IO.MemoryStream
+				sw = New StreamWriter(objStream)
 			End If
 
 			Try
@@ -143,13 +140,13 @@ Public Class POP3Socket
 				Loop Until strBuffer.EndsWith(STRMSGTERMINATOR)
 			Catch ex As Exception
 				' The stream, and with it temp.dat, is closed before the error goes to the caller.
-				obj_Temp.Close()
+				objStream.Close()
 				Throw
 			End Try
-			obj_Temp.Flush()
+			objStream.Flush()
 			' Rewound so the caller reads from the start.
-			obj_Temp.Position = 0
-			Return obj_Temp
+			objStream.Position = 0
+			Return objStream
 		End If
 		Return Nothing
 	End Function

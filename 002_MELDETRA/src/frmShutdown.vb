@@ -53,7 +53,7 @@ Public Class frmShutdown
         End If
         iCurrentTicks = iCurrentTicks + 1
         ' The first tick with 60 shows 60 - 1 = 59 as "0:59".
-        btnShutdown.Text = "Shutdown" & " " & "(" & ConvertSecsToMinutes(TickerTimes - iCurrentTicks) & " sec." & ")"
+        btnShutdown.Text = "Shutdown (" & ConvertSecsToMinutes(TickerTimes - iCurrentTicks) & " sec.)"
 
 
 

@@ -58,10 +58,10 @@ Module modFileAndFolderActions
 
     Public Function QualifyPath(ByVal Path As String) As String
         'qualifies the path
-        Dim Q As String = Microsoft.VisualBasic.Right(Path, 1)
+        Dim LastChar As String = Microsoft.VisualBasic.Right(Path, 1)
         Dim QualifiedPath As String
         ' Adds a trailing backslash only when one is missing; an empty path becomes "\".
-        If Not Q = "\" Then
+        If Not LastChar = "\" Then
             QualifiedPath = Path & "\"
         Else
             QualifiedPath = Path

@@ -9,26 +9,26 @@ Module modLogging
     ''' XmlResolver = Nothing stops DTDs and external entities from being fetched. A missing or
     ''' unparsable file yields an empty LOGGING root, which replaces the file on the next save.
     ''' </summary>
-    Public Function LoadDomDocument(ByVal XML As String) As XmlDocument
+    Public Function LoadDomDocument(ByVal XmlFile As String) As XmlDocument
         Dim doc As New XmlDocument
         doc.XmlResolver = Nothing
         Dim LogFile As FileInfo
         ' Callers pass the log beside the program, the file that saving writes.
-        LogFile = My.Computer.FileSystem.GetFileInfo(XML)
+        LogFile = My.Computer.FileSystem.GetFileInfo(XmlFile)
         If Not LogFile.Exists Then
             'No Xml file? Create a new DOM
-            doc.LoadXml("<" & "LOGGING></LOGGING>")
+            doc.LoadXml("<LOGGING></LOGGING>")
         Else
             Try
-                doc.Load(XML)
+                doc.Load(XmlFile)
             Catch ex As Exception
-                doc.LoadXml("<" & "LOGGING></LOGGING>")
+                doc.LoadXml("<LOGGING></LOGGING>")
             End Try
         End If
         LoadDomDocument = doc
     End Function
     Public Sub ClearAllXmlEntrys()
-        Dim doc As New XmlDocument
+        Dim doc As XmlDocument
         Dim root As XmlElement
         doc = LoadDomDocument(Application.StartupPath & "\XMLLog.xml")
         root = doc.SelectSingleNode( _
@@ -51,7 +51,7 @@ Module modLogging
         StripChars = Line
     End Function
     Public Sub AddLogEntry(ByVal LogLine As String, ByVal Type As String, Optional ByVal Parset As String = "")
-        Dim doc As New XmlDocument
+        Dim doc As XmlDocument
         Dim root As XmlElement
         Dim e As XmlElement
         Dim x As XmlAttribute
