@@ -263,11 +263,11 @@ Public Class frmMain
 
     End Sub
     Private Sub CheckForUpdates()
-        Dim p As New Process
-        p.StartInfo.FileName = "MELDETRA Updater.exe"
+        Dim UpdaterProcess As New Process
+        UpdaterProcess.StartInfo.FileName = "MELDETRA Updater.exe"
         If My.Settings.AutoUpdate Then
             Try
-                p.Start()
+                UpdaterProcess.Start()
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
 

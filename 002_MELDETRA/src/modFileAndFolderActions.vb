@@ -135,14 +135,11 @@ Module modFileAndFolderActions
     End Function
 
     Public Function GetParSetName(ByVal strParSet As String) As String
-        Dim strParSetTemp As String
         Dim intLastBackslash As Integer
 
         intLastBackslash = InStrRev(strParSet, "\", , CompareMethod.Text)
         ' Returns the whole string when there is no backslash, because InStrRev gives 0.
-        strParSetTemp = Mid(strParSet, intLastBackslash + 1)
-
-        GetParSetName = strParSetTemp
+        GetParSetName = Mid(strParSet, intLastBackslash + 1)
     End Function
 
     Public Sub MakeExtractionFolder(ByVal Folder As String)

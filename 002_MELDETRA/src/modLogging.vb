@@ -53,8 +53,8 @@ Module modLogging
     Public Sub AddLogEntry(ByVal LogLine As String, ByVal Type As String, Optional ByVal Parset As String = "")
         Dim doc As XmlDocument
         Dim root As XmlElement
-        Dim e As XmlElement
-        Dim x As XmlAttribute
+        Dim ParsetElement As XmlElement
+        Dim NameAttribute As XmlAttribute
         ' Any failure skips that step and continues, so logging never raises an error to callers.
         ' Type, upper-cased, must be a valid element name such as INFO or FILE.
         On Error Resume Next
@@ -65,35 +65,35 @@ Module modLogging
         If Not Parset = "" Then
             ' When there is no PARSET at all, the first one gets this name, so the named lookup
             ' below finds it and no duplicate is made.
-            e = doc.SelectSingleNode( _
+            ParsetElement = doc.SelectSingleNode( _
                 "//LOGGING/PARSET")
-            If e Is Nothing Then
-                e = doc.CreateElement("PARSET")
-                x = doc.CreateAttribute("Name")
-                x.Value = Parset
-                e.Attributes.Append(x)
-                root.AppendChild(e)
+            If ParsetElement Is Nothing Then
+                ParsetElement = doc.CreateElement("PARSET")
+                NameAttribute = doc.CreateAttribute("Name")
+                NameAttribute.Value = Parset
+                ParsetElement.Attributes.Append(NameAttribute)
+                root.AppendChild(ParsetElement)
             End If
             ' Parset sits inside "..." in the XPath, so a name containing an apostrophe is found
             ' too; Windows file names hold no double quote.
-            e = doc.SelectSingleNode( _
+            ParsetElement = doc.SelectSingleNode( _
                   "//LOGGING/PARSET[@Name=""" & Parset & """]")
-            If e Is Nothing Then
-                e = doc.CreateElement("PARSET")
-                x = doc.CreateAttribute("Name")
-                x.Value = Parset
-                e.Attributes.Append(x)
-                root.AppendChild(e)
+            If ParsetElement Is Nothing Then
+                ParsetElement = doc.CreateElement("PARSET")
+                NameAttribute = doc.CreateAttribute("Name")
+                NameAttribute.Value = Parset
+                ParsetElement.Attributes.Append(NameAttribute)
+                root.AppendChild(ParsetElement)
             End If
-            e = doc.SelectSingleNode( _
+            ParsetElement = doc.SelectSingleNode( _
                  "//LOGGING/PARSET[@Name=""" & Parset & """]")
-            Dim e2 As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
-            e2.InnerText = LogLine
-            e.AppendChild(e2)
+            Dim EntryElement As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
+            EntryElement.InnerText = LogLine
+            ParsetElement.AppendChild(EntryElement)
         Else
-            Dim e2 As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
-            e2.InnerText = LogLine
-            root.AppendChild(e2)
+            Dim EntryElement As System.Xml.XmlElement = doc.CreateElement(UCase(Type))
+            EntryElement.InnerText = LogLine
+            root.AppendChild(EntryElement)
         End If
 
         ' The whole document is rewritten for each entry.
